@@ -1,0 +1,10 @@
+using System.Runtime.InteropServices;
+
+namespace MEDIALib
+{
+	/// <summary>
+	/// Handler type for the DblClick event, kept hidden from COM.
+	/// </summary>
+	[ComVisible(false)]
+	public delegate void _DMediaEvents_DblClickEventHandler();
+}

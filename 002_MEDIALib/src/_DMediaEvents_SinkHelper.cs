@@ -1,0 +1,122 @@
+using System.Runtime.InteropServices;
+
+namespace MEDIALib
+{
+  /// <summary>
+  /// Receives the control's COM events and forwards each to the delegate stored for it. Because the
+  /// class exposes no class interface, COM sees only _DMediaEvents.
+  /// </summary>
+  [ClassInterface(ClassInterfaceType.None)]
+  internal sealed class _DMediaEvents_SinkHelper : _DMediaEvents
+  {
+    /// <summary>
+    /// Cookie for this sink's connection-point subscription. It stays 0 until the sink is
+    /// connected.
+    /// </summary>
+    public int m_dwCookie;
+    /// <summary>
+    /// Each delegate field stays null until a handler is attached. An event with no handler is
+    /// dropped without error.
+    /// </summary>
+    public _DMediaEvents_CDVolumeEventHandler m_CDVolumeDelegate;
+    public _DMediaEvents_CDMuteEventHandler m_CDMuteDelegate;
+    public _DMediaEvents_VUPeakLevelEventHandler m_VUPeakLevelDelegate;
+    public _DMediaEvents_MediaPositionEventHandler m_MediaPositionDelegate;
+    public _DMediaEvents_FileLoadedEventHandler m_FileLoadedDelegate;
+    public _DMediaEvents_FinishedEventHandler m_FinishedDelegate;
+    public _DMediaEvents_ErrorEventHandler m_ErrorDelegate;
+    public _DMediaEvents_MouseMoveEventHandler m_MouseMoveDelegate;
+    public _DMediaEvents_MouseUpEventHandler m_MouseUpDelegate;
+    public _DMediaEvents_DblClickEventHandler m_DblClickDelegate;
+    public _DMediaEvents_ClickEventHandler m_ClickDelegate;
+
+    public void CDVolume(int a)
+    {
+      if (m_CDVolumeDelegate != null)
+        m_CDVolumeDelegate(a);
+    }
+
+    public void CDMute(bool a)
+    {
+      if (m_CDMuteDelegate != null)
+        m_CDMuteDelegate(a);
+    }
+
+    public void VUPeakLevel(short a, short b, short c)
+    {
+      if (m_VUPeakLevelDelegate != null)
+        m_VUPeakLevelDelegate(a, b, c);
+    }
+
+    public void MediaPosition(string a, int b)
+    {
+      if (m_MediaPositionDelegate != null)
+        m_MediaPositionDelegate(a, b);
+    }
+
+    public void FileLoaded()
+    {
+      if (m_FileLoadedDelegate != null)
+        m_FileLoadedDelegate();
+    }
+
+    public void Finished()
+    {
+      if (m_FinishedDelegate != null)
+        m_FinishedDelegate();
+    }
+
+    /// <summary>
+    /// The ref string and ref bool are passed through by reference, so a handler's changes to them
+    /// reach the control after this returns.
+    /// </summary>
+    public void Error(short a, ref string b, int c, string d, string e, int f, ref bool g)
+    {
+      if (m_ErrorDelegate != null)
+        m_ErrorDelegate(a, ref b, c, d, e, f, ref g);
+    }
+
+    public void MouseMove(short a, short b, int c, int d)
+    {
+      if (m_MouseMoveDelegate != null)
+        m_MouseMoveDelegate(a, b, c, d);
+    }
+
+    public void MouseUp(short a, short b, int c, int d)
+    {
+      if (m_MouseUpDelegate != null)
+        m_MouseUpDelegate(a, b, c, d);
+    }
+
+    public void DblClick()
+    {
+      if (m_DblClickDelegate != null)
+        m_DblClickDelegate();
+    }
+
+    public void Click()
+    {
+      if (m_ClickDelegate != null)
+        m_ClickDelegate();
+    }
+
+    /// <summary>
+    /// Starts with no cookie and no handlers, so every event is ignored until it is wired up.
+    /// </summary>
+    internal _DMediaEvents_SinkHelper()
+    {
+      this.m_dwCookie = 0;
+      this.m_CDVolumeDelegate = (_DMediaEvents_CDVolumeEventHandler) null;
+      this.m_CDMuteDelegate = (_DMediaEvents_CDMuteEventHandler) null;
+      this.m_VUPeakLevelDelegate = (_DMediaEvents_VUPeakLevelEventHandler) null;
+      this.m_MediaPositionDelegate = (_DMediaEvents_MediaPositionEventHandler) null;
+      this.m_FileLoadedDelegate = (_DMediaEvents_FileLoadedEventHandler) null;
+      this.m_FinishedDelegate = (_DMediaEvents_FinishedEventHandler) null;
+      this.m_ErrorDelegate = (_DMediaEvents_ErrorEventHandler) null;
+      this.m_MouseMoveDelegate = (_DMediaEvents_MouseMoveEventHandler) null;
+      this.m_MouseUpDelegate = (_DMediaEvents_MouseUpEventHandler) null;
+      this.m_DblClickDelegate = (_DMediaEvents_DblClickEventHandler) null;
+      this.m_ClickDelegate = (_DMediaEvents_ClickEventHandler) null;
+    }
+  }
+}
