@@ -94,5 +94,17 @@ namespace MEDIALib
     [DispId(-552)]
     [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
     public virtual extern void AboutBox();
+
+    public virtual extern event _DMediaEvents_ClickEventHandler Click;
+    public virtual extern event _DMediaEvents_DblClickEventHandler DblClick;
+    public virtual extern event _DMediaEvents_MouseUpEventHandler MouseUp;
+    public virtual extern event _DMediaEvents_MouseMoveEventHandler MouseMove;
+    public virtual extern event _DMediaEvents_ErrorEventHandler Error;
+    public virtual extern event _DMediaEvents_FinishedEventHandler Finished;
+    public virtual extern event _DMediaEvents_FileLoadedEventHandler FileLoaded;
+    public virtual extern event _DMediaEvents_MediaPositionEventHandler MediaPosition;
+    public virtual extern event _DMediaEvents_VUPeakLevelEventHandler VUPeakLevel;
+    public virtual extern event _DMediaEvents_CDMuteEventHandler CDMute;
+    public virtual extern event _DMediaEvents_CDVolumeEventHandler CDVolume;
   }
 }
