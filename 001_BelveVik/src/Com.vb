@@ -75,16 +75,16 @@ Module Com
                         ' stored as 100. A value that is not numeric throws here and ends the read
                         ' at this line. Only the upper bound is applied.
                         If line.Substring(line.IndexOf(">") + 1) > 100 Then
-                            pVariables.VolumeLevel() = 100
+                            pVariables.set_VolumeLevel(100)
                         Else
-                            pVariables.VolumeLevel() = line.Substring(line.IndexOf(">") + 1)
+                            pVariables.set_VolumeLevel(line.Substring(line.IndexOf(">") + 1))
                         End If
                     ElseIf title = "<Shuffle>" Then
-                        pVariables.Shuffle() = line.Substring(line.IndexOf(">") + 1)
+                        pVariables.set_Shuffle(line.Substring(line.IndexOf(">") + 1))
                     ElseIf title = "<frmAddFiles.subFolders>" Then
-                        pVariables.IncludeSubfolders = line.Substring(line.IndexOf(">") + 1)
+                        pVariables.set_IncludeSubfolders(line.Substring(line.IndexOf(">") + 1))
                     ElseIf title = "<DebugMenu>" Then
-                        pVariables.debugmenu = line.Substring(line.IndexOf(">") + 1)
+                        pVariables.set_debugmenu(line.Substring(line.IndexOf(">") + 1))
                     ElseIf title = "<SuppressExcluded>" Then
                         pVariables.setpSuppressExcludedNotification(line.Substring(line.IndexOf(">") + 1))
                     End If
@@ -114,10 +114,10 @@ Module Com
             sl.WriteLine("<Nickname>" & CStr(pVariables.getNickname))
             sl.WriteLine("<CommandString>" & pVariables.getCommandString)
             sl.WriteLine("<ft>" & CStr(pVariables.getFirstTime))
-            sl.WriteLine("<Volume>" & pVariables.VolumeLevel)
-            sl.WriteLine("<Shuffle>" & pVariables.Shuffle)
-            sl.WriteLine("<frmAddFiles.subFolders>" & CStr(pVariables.IncludeSubFolers))
-            sl.WriteLine("<DebugMenu>" & pVariables.debugmenu)
+            sl.WriteLine("<Volume>" & pVariables.get_VolumeLevel)
+            sl.WriteLine("<Shuffle>" & pVariables.get_Shuffle)
+            sl.WriteLine("<frmAddFiles.subFolders>" & CStr(pVariables.get_IncludeSubFolers))
+            sl.WriteLine("<DebugMenu>" & pVariables.get_debugmenu)
             sl.WriteLine("<SuppressExcluded>" & pVariables.getpSuppressExcludedNotification)
             sl.Close()
         Catch E As Exception

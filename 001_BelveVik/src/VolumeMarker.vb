@@ -33,11 +33,11 @@ Public Class VolumeMarker
         If e.X <= 79 Then
             VolumeBar.Left = e.X
             pMediaPlayer.settings.volume = e.X * 1.25
-            pVariables.VolumeLevel = e.X * 1.25
+            pVariables.set_VolumeLevel(e.X * 1.25)
         Else
             VolumeBar.Left = 88 - VolumeBar.Width
             pMediaPlayer.settings.volume = 100
-            pVariables.VolumeLevel = 100
+            pVariables.set_VolumeLevel(100)
         End If
         RaiseEvent valueChanged()
     End Sub
@@ -55,7 +55,7 @@ Public Class VolumeMarker
         Else
             VolumeBar.Left = value / 1.25
         End If
-        pVariables.VolumeLevel = value
+        pVariables.set_VolumeLevel(value)
         pVolume = value
     End Sub
 
@@ -85,12 +85,12 @@ Public Class VolumeMarker
         If VolumeBar.Left > 88 Then
             VolumeBar.Left = 88 - VolumeBar.Width
             pMediaPlayer.settings.volume = 100
-            pVariables.VolumeLevel = 100
+            pVariables.set_VolumeLevel(100)
             dragMove = False
         Else
             ' Volume comes from the bar's centre: Left 30 and Width 8 give (30 + 4) * 1.25 = 42.5.
             pMediaPlayer.settings.volume = ((VolumeBar.Left + VolumeBar.Width / 2) * 1.25)
-            pVariables.VolumeLevel = ((VolumeBar.Left + VolumeBar.Width / 2) * 1.25)
+            pVariables.set_VolumeLevel(((VolumeBar.Left + VolumeBar.Width / 2) * 1.25))
             dragMove = False
         End If
     End Sub

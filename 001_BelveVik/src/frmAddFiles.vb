@@ -68,7 +68,7 @@ Partial Public Class frmAddFiles
         ' ******************************************************************************************
         ' INITIALIZE FORM WITH INCLUDE SUBFOLDERS AS TRUE IF THATS WHAT PREFERENCES ARE SET AT
         ' ******************************************************************************************
-        If pVariables.IncludeSubFolers = True Then
+        If pVariables.get_IncludeSubFolers = True Then
             ' Setting Checked here raises CheckedChanged, so loading also writes the preference
             ' back and calls updateAIEKONpref. A false preference leaves the designer default,
             ' which is unchecked.
@@ -94,7 +94,7 @@ Partial Public Class frmAddFiles
         ' ******************************************************************************************
         ' SET INCLUDE SUB FOLDERS
         ' ******************************************************************************************
-        pVariables.IncludeSubfolders = cksubFolders.Checked
+        pVariables.set_IncludeSubfolders(cksubFolders.Checked)
         ' Runs on every toggle, including the one raised during form load, so the choice is saved
         ' without pressing OK.
         updateAIEKONpref()
@@ -107,7 +107,7 @@ Partial Public Class frmAddFiles
         If txtFile.Enabled = True And txtFile.Text <> "" Then
             ' The text box can be edited, so a typed path is added as well. An empty box adds
             ' nothing, but OK still closes the form.
-            pVariables.MediaPlayer.mediaCollection.add(txtFile.Text)
+            pVariables.get_MediaPlayer.mediaCollection.add(txtFile.Text)
         End If
         Me.Close()
     End Sub

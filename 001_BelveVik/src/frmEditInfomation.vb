@@ -66,7 +66,7 @@ Public Class frmEditInfomation
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Cancel = True
+        pVariables.set_Cancel(True)
         Me.Close()
     End Sub
 
@@ -351,7 +351,7 @@ Public Class frmEditInfomation
         Dim mediaList As IWMPPlaylist
         Dim direction As Integer
         Dim upperlimit As Integer
-        peltazoPlayer = MediaPlayer
+        peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the artist " & originalArtist & Chr(13) & Chr(10) & " to the artist " & txtArtist.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             ' getByAttribute matches the old value exactly, so songs whose text differs even
@@ -378,7 +378,7 @@ Public Class frmEditInfomation
         Dim mediaList As IWMPPlaylist
         Dim direction As Integer
         Dim upperlimit As Integer
-        peltazoPlayer = MediaPlayer
+        peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the genre " & originalGenre & Chr(13) & Chr(10) & " to the genre " & txtGenre.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             ' The same exact match on the old genre applies here. All matching songs are rewritten
@@ -403,7 +403,7 @@ Public Class frmEditInfomation
         Dim mediaList As IWMPPlaylist
         Dim direction As Integer
         Dim upperlimit As Integer
-        peltazoPlayer = MediaPlayer
+        peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the album " & originalAlbum & Chr(13) & Chr(10) & " to the album " & txtAlbum.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("album", originalAlbum)

@@ -38,7 +38,7 @@ Public Class frmFirstTime
             Button2.Enabled = False
             Exit Sub
         Else
-            writeGrammar(MediaPlayer, getNickname)
+            writeGrammar(pVariables.get_MediaPlayer, getNickname)
             ' The grammar is written before the first-run flag is cleared and the preferences are
             ' saved.
             setFirstTime(False) : updateAIEKONpref()
@@ -59,7 +59,7 @@ Public Class frmFirstTime
             Button2.Enabled = False
             Exit Sub
         Else
-            writeGrammar(MediaPlayer, getNickname)
+            writeGrammar(pVariables.get_MediaPlayer, getNickname)
             setFirstTime(False) : updateAIEKONpref()
             Me.Close()
         End If

@@ -112,7 +112,7 @@ Public Class frmMissingInfo
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         ' Only cmdEdit_Click sets this flag.
         If writegrammar = True Then
-            com.writeGrammar(MediaPlayer, getNickname)
+            com.writeGrammar(pVariables.get_MediaPlayer, getNickname)
         End If
         Me.Close()
     End Sub
@@ -142,8 +142,8 @@ Public Class frmMissingInfo
         Loop
 
         ' Cancel is reset so the next edit starts clear. A cancelled song stays in the list.
-        If Cancel = True Then
-            Cancel = False
+        If pVariables.get_Cancel = True Then
+            pVariables.set_Cancel(False)
             Exit Sub
         End If
 
@@ -156,13 +156,13 @@ Public Class frmMissingInfo
     Private Sub frmMissingInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim xMedia As WMPLib.IWMPMedia, xPlaylist As WMPLib.IWMPPlaylist, xPos As Double
 
-        If MediaPlayer.playState = 3 = True Then
-            xPlaylist = MediaPlayer.currentPlaylist
-            xMedia = MediaPlayer.currentMedia
-            xPos = MediaPlayer.controls.currentPosition
+        If pVariables.get_MediaPlayer.playState = 3 = True Then
+            xPlaylist = pVariables.get_MediaPlayer.currentPlaylist
+            xMedia = pVariables.get_MediaPlayer.currentMedia
+            xPos = pVariables.get_MediaPlayer.controls.currentPosition
         End If
 
-        iMediaPlayer = MediaPlayer
+        iMediaPlayer = pVariables.get_MediaPlayer
         Dim eExcludedArray As ArrayList = com.getExcludedArray()
         Dim eSourceArray As ArrayList = com.getSourceArray()
         Dim frmLoading As New frmUpdateLib
@@ -200,10 +200,10 @@ Public Class frmMissingInfo
         ' Playback is restored only if it was playing on load. On Error Resume Next keeps a failed
         ' restore from raising an error.
         If Not xPlaylist Is Nothing Then
-            MediaPlayer.currentPlaylist = xPlaylist
-            MediaPlayer.currentMedia = xMedia
-            MediaPlayer.controls.currentPosition = xPos
-            MediaPlayer.controls.play()
+            pVariables.get_MediaPlayer.currentPlaylist = xPlaylist
+            pVariables.get_MediaPlayer.currentMedia = xMedia
+            pVariables.get_MediaPlayer.controls.currentPosition = xPos
+            pVariables.get_MediaPlayer.controls.play()
         End If
 
         Exit Sub

@@ -33,7 +33,7 @@ Public Class frmSounds
         Call setpVariableSounds()
         ' Argument order differs from the node order: SongFound is passed before SongNotFound, and
         ' Paused comes last. Keep it matched to the parameter list of writeSoundPreferences.
-        Call Com.writeSoundPreferences(pVariables.gets_Hello, pVariables.gets_Goodbye, pVariables.gets_SongFound, pVariables.gets_SongNotFound, pVariables.gets_Okay, pVariables.gets_Error, pVariables.gets_SettingsChanged, pVariables.gets_SpeechEna, pVariables.gets_SpeechDis, pVariables.gets_Playing, pVariables.gets_Stopped, pVariables.gets_Next, pVariables.gets_Previous, pVariables.gets_Paused, pVariables.Voice)
+        Call Com.writeSoundPreferences(pVariables.gets_Hello, pVariables.gets_Goodbye, pVariables.gets_SongFound, pVariables.gets_SongNotFound, pVariables.gets_Okay, pVariables.gets_Error, pVariables.gets_SettingsChanged, pVariables.gets_SpeechEna, pVariables.gets_SpeechDis, pVariables.gets_Playing, pVariables.gets_Stopped, pVariables.gets_Next, pVariables.gets_Previous, pVariables.gets_Paused, pVariables.get_Voice())
         Call Me.Close()
     End Sub
 
@@ -46,7 +46,7 @@ Public Class frmSounds
         ' This is captured after setNodesStraight. Checking a voice radio button there can raise
         ' its CheckedChanged handler and rewrite pVariables.Voice first. For example, an empty
         ' voice has already become "Buttercup" by this point.
-        currentVoice = pVariables.Voice
+        currentVoice = pVariables.get_Voice()
     End Sub
     ''' <summary>
     ''' Copies the 14 stored event settings into the tree and picks the voice radio button. Node n
@@ -574,7 +574,7 @@ Public Class frmSounds
         ' tvSounds.SelectedNode without checking it.
         tvSounds.SelectedNode = tvSounds.Nodes(0)
 
-        Select Case pVariables.Voice
+        Select Case pVariables.get_Voice()
             Case "Buttercup"
                 rbButter.Checked = True
             Case "Alex"
@@ -596,7 +596,7 @@ Public Class frmSounds
     Private Sub setpVariableSounds()
         ' With the Computer voice nothing in the tree is copied back, so OK writes the settings as
         ' they were loaded.
-        If pVariables.Voice = "Computer" Then
+        If pVariables.get_Voice() = "Computer" Then
             Exit Sub
         End If
         Dim i As Integer
@@ -700,36 +700,45 @@ Public Class frmSounds
                         pVariables.setp_Stopped(SongPath(i))
                     End If
                 Case 12
-                    pVariables.sets_Paused(calc)
-                    If calc = 0 Then
-                        pVariables.setp_Paused("None")
-                    Else
-                        pVariables.setp_Paused(SongPath(i))
-                    End If
-                Case 13
                     pVariables.sets_Next(calc)
                     If calc = 0 Then
                         pVariables.setp_Next("None")
                     Else
                         pVariables.setp_Next(SongPath(i))
                     End If
-                Case 14
+                Case 13
                     pVariables.sets_Previous(calc)
                     If calc = 0 Then
                         pVariables.setp_Previous("None")
                     Else
                         pVariables.setp_Previous(SongPath(i))
                     End If
+                Case 14
+                    pVariables.sets_Paused(calc)
+                    If calc = 0 Then
+                        pVariables.setp_Paused("None")
+                    Else
+                        pVariables.setp_Paused(SongPath(i))
+                    End If
             End Select
         Next i
     End Sub
 
     ''' <summary>
-    ''' Plays the sound file for the index of the selected node. It needs a selected node, which
-    ''' setNodesStraight makes sure of on load.
+    ''' Plays the event of the selected node, or of its parent when a Formal or Casual child is
+    ''' selected: the Computer voice speaks its text, any other voice plays its sound file. It needs
+    ''' a selected node, which setNodesStraight makes sure of on load.
     ''' </summary>
     Private Sub cmdPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPlay.Click
-        Dim ass As String = SongPath(tvSounds.SelectedNode.Index)
+        Dim eventIndex As Integer = tvSounds.SelectedNode.Index
+        If Not tvSounds.SelectedNode.Parent Is Nothing Then eventIndex = tvSounds.SelectedNode.Parent.Index
+        If pVariables.get_Voice() = "Computer" Then
+            ' The hal.aini lines are loaded at startup only when the Computer voice was already chosen.
+            If pVariables.get_Hello() Is Nothing Then Com.getComputerVoiceLines()
+            generateVoice(eventIndex)
+            Exit Sub
+        End If
+        Dim ass As String = SongPath(eventIndex)
         Dim mPlayer As New SoundPlayer(ass)
         mPlayer.PlaySound()
     End Sub
@@ -738,12 +747,12 @@ Public Class frmSounds
         ' The voice radio buttons have already written pVariables.Voice, so it is put back here.
         ' Tree changes need no undo, because they reach pVariables only through setpVariableSounds
         ' on OK.
-        pVariables.Voice = currentVoice
+        pVariables.set_Voice(currentVoice)
         Me.Close()
     End Sub
     ''' <summary>
     ''' Speaks the pVariables text for event j with SAPI default flags, which wait until speech
-    ''' ends. j uses the node order, except that 11 to 13 are pause, next and previous.
+    ''' ends. j uses the node order, so 11 to 13 are next, previous and paused.
     ''' </summary>
     Private Sub generateVoice(ByVal j As Integer)
         Dim smm As New SpeechLib.SpVoice
@@ -751,33 +760,33 @@ Public Class frmSounds
 
         Select Case j
             Case 0
-                smm.Speak(pVariables.Hello, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_Hello(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 1
-                smm.Speak(pVariables.Goodbye, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_Goodbye(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 2
-                smm.Speak(pVariables.snf, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_snf(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 3
-                smm.Speak(pVariables.sf, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_sf(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 4
-                smm.Speak(pVariables.okay, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_okay(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 5
-                smm.Speak(pVariables.error, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_error(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 6
-                smm.Speak(pVariables.SettingsChanged, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_SettingsChanged(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 7
-                smm.Speak(pVariables.speechena, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_speechena(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 8
-                smm.Speak(pVariables.speechdis, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_speechdis(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 9
-                smm.Speak(pVariables.play, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_play(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 10
-                smm.Speak(pVariables.stop, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_stop(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 11
-                smm.Speak(pVariables.pause, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_next(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 12
-                smm.Speak(pVariables.next, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_previous(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 13
-                smm.Speak(pVariables.previous, SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                smm.Speak(pVariables.get_pause(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
         End Select
     End Sub
 
@@ -787,19 +796,19 @@ Public Class frmSounds
     ''' </summary>
     Private Sub rbButter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbButter.CheckedChanged
         If rbButter.Checked = True Then
-            pVariables.Voice = "Buttercup"
+            pVariables.set_Voice("Buttercup")
         End If
     End Sub
 
     Private Sub rbAlex_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbAlex.CheckedChanged
         If rbAlex.Checked = True Then
-            pVariables.Voice = "Alex"
+            pVariables.set_Voice("Alex")
         End If
     End Sub
 
     Private Sub rbComp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbComp.CheckedChanged
         If rbComp.Checked = True Then
-            pVariables.Voice = "Computer"
+            pVariables.set_Voice("Computer")
         End If
     End Sub
 
@@ -889,7 +898,7 @@ Public Class frmSounds
     Private Function SongPath(ByVal k As Integer)
         ' pVariables.Voice is used as a folder name as it stands, so the folder under sounds must
         ' match the voice name exactly.
-        Dim path As String = Application.StartupPath & "\sounds\" & pVariables.Voice & "\"
+        Dim path As String = Application.StartupPath & "\sounds\" & pVariables.get_Voice() & "\"
         Dim ret As Object
         Dim [type] As String
         ' The folder type is read from the selected node. A top-level node uses its first child's
