@@ -1604,13 +1604,14 @@ g:      timer.Stop()
 
 
     ''' <summary>
-    ''' Closing is always cancelled. The form shuts down through closingTime, which speaks the
-    ''' goodbye and saves changed preferences, and tmrClose does the actual exit.
+    ''' Closing is cancelled unless tmrClose is running. The form shuts down through closingTime,
+    ''' which speaks the goodbye and saves changed preferences, and tmrClose does the actual exit.
     ''' </summary>
     Private Sub frmPeltazoGUI_Closing(ByVal sender As Object, _
     ByVal e As System.ComponentModel.CancelEventArgs) _
     Handles MyBase.Closing
 
+        If tmrClose.Enabled = True Then Exit Sub
         e.Cancel = True
         closingTime()
 
@@ -1627,9 +1628,9 @@ g:      timer.Stop()
         If time < 10 Then
             time = time + 1
         Else
+            Application.Exit()
             tmrClose.Stop()
             tmrClose.Enabled = False
-            Application.Exit()
         End If
     End Sub
 

@@ -83,13 +83,12 @@ Public Class frmSounds
                 tvSounds.Nodes(0).FirstNode.NextNode.ImageIndex = 1
                 tvSounds.Nodes(0).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(0).Expand()
-            ' Casual: the parent itself is left unchecked and only the second child is checked.
-            ' setpVariableSounds reads a node as 0 when its parent is unchecked, so this state
-            ' reads back as off, not 2.
+            ' Casual: the parent and its second child are checked, which setpVariableSounds reads
+            ' back as 2.
             Case 2
-                tvSounds.Nodes(0).Checked = False
-                tvSounds.Nodes(0).ImageIndex = 1
-                tvSounds.Nodes(0).SelectedImageIndex = 1
+                tvSounds.Nodes(0).Checked = True
+                tvSounds.Nodes(0).ImageIndex = 0
+                tvSounds.Nodes(0).SelectedImageIndex = 0
                 tvSounds.Nodes(0).FirstNode.Checked = False
                 tvSounds.Nodes(0).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(0).FirstNode.SelectedImageIndex = 1
@@ -124,9 +123,9 @@ Public Class frmSounds
                 tvSounds.Nodes(1).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(1).Expand()
             Case 2
-                tvSounds.Nodes(1).Checked = False
-                tvSounds.Nodes(1).ImageIndex = 1
-                tvSounds.Nodes(1).SelectedImageIndex = 1
+                tvSounds.Nodes(1).Checked = True
+                tvSounds.Nodes(1).ImageIndex = 0
+                tvSounds.Nodes(1).SelectedImageIndex = 0
                 tvSounds.Nodes(1).FirstNode.Checked = False
                 tvSounds.Nodes(1).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(1).FirstNode.SelectedImageIndex = 1
@@ -162,9 +161,9 @@ Public Class frmSounds
                 tvSounds.Nodes(2).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(2).Expand()
             Case 2
-                tvSounds.Nodes(2).Checked = False
-                tvSounds.Nodes(2).ImageIndex = 1
-                tvSounds.Nodes(2).SelectedImageIndex = 1
+                tvSounds.Nodes(2).Checked = True
+                tvSounds.Nodes(2).ImageIndex = 0
+                tvSounds.Nodes(2).SelectedImageIndex = 0
                 tvSounds.Nodes(2).FirstNode.Checked = False
                 tvSounds.Nodes(2).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(2).FirstNode.SelectedImageIndex = 1
@@ -198,9 +197,9 @@ Public Class frmSounds
                 tvSounds.Nodes(3).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(3).Expand()
             Case 2
-                tvSounds.Nodes(3).Checked = False
-                tvSounds.Nodes(3).ImageIndex = 1
-                tvSounds.Nodes(3).SelectedImageIndex = 1
+                tvSounds.Nodes(3).Checked = True
+                tvSounds.Nodes(3).ImageIndex = 0
+                tvSounds.Nodes(3).SelectedImageIndex = 0
                 tvSounds.Nodes(3).FirstNode.Checked = False
                 tvSounds.Nodes(3).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(3).FirstNode.SelectedImageIndex = 1
@@ -234,9 +233,9 @@ Public Class frmSounds
                 tvSounds.Nodes(4).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(4).Expand()
             Case 2
-                tvSounds.Nodes(4).Checked = False
-                tvSounds.Nodes(4).ImageIndex = 1
-                tvSounds.Nodes(4).SelectedImageIndex = 1
+                tvSounds.Nodes(4).Checked = True
+                tvSounds.Nodes(4).ImageIndex = 0
+                tvSounds.Nodes(4).SelectedImageIndex = 0
                 tvSounds.Nodes(4).FirstNode.Checked = False
                 tvSounds.Nodes(4).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(4).FirstNode.SelectedImageIndex = 1
@@ -270,9 +269,9 @@ Public Class frmSounds
                 tvSounds.Nodes(5).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(5).Expand()
             Case 2
-                tvSounds.Nodes(5).Checked = False
-                tvSounds.Nodes(5).ImageIndex = 1
-                tvSounds.Nodes(5).SelectedImageIndex = 1
+                tvSounds.Nodes(5).Checked = True
+                tvSounds.Nodes(5).ImageIndex = 0
+                tvSounds.Nodes(5).SelectedImageIndex = 0
                 tvSounds.Nodes(5).FirstNode.Checked = False
                 tvSounds.Nodes(5).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(5).FirstNode.SelectedImageIndex = 1
@@ -306,9 +305,9 @@ Public Class frmSounds
                 tvSounds.Nodes(6).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(6).Expand()
             Case 2
-                tvSounds.Nodes(6).Checked = False
-                tvSounds.Nodes(6).ImageIndex = 1
-                tvSounds.Nodes(6).SelectedImageIndex = 1
+                tvSounds.Nodes(6).Checked = True
+                tvSounds.Nodes(6).ImageIndex = 0
+                tvSounds.Nodes(6).SelectedImageIndex = 0
                 tvSounds.Nodes(6).FirstNode.Checked = False
                 tvSounds.Nodes(6).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(6).FirstNode.SelectedImageIndex = 1
@@ -342,9 +341,9 @@ Public Class frmSounds
                 tvSounds.Nodes(7).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(7).Expand()
             Case 2
-                tvSounds.Nodes(7).Checked = False
-                tvSounds.Nodes(7).ImageIndex = 1
-                tvSounds.Nodes(7).SelectedImageIndex = 1
+                tvSounds.Nodes(7).Checked = True
+                tvSounds.Nodes(7).ImageIndex = 0
+                tvSounds.Nodes(7).SelectedImageIndex = 0
                 tvSounds.Nodes(7).FirstNode.Checked = False
                 tvSounds.Nodes(7).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(7).FirstNode.SelectedImageIndex = 1
@@ -378,9 +377,9 @@ Public Class frmSounds
                 tvSounds.Nodes(8).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(8).Expand()
             Case 2
-                tvSounds.Nodes(8).Checked = False
-                tvSounds.Nodes(8).ImageIndex = 1
-                tvSounds.Nodes(8).SelectedImageIndex = 1
+                tvSounds.Nodes(8).Checked = True
+                tvSounds.Nodes(8).ImageIndex = 0
+                tvSounds.Nodes(8).SelectedImageIndex = 0
                 tvSounds.Nodes(8).FirstNode.Checked = False
                 tvSounds.Nodes(8).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(8).FirstNode.SelectedImageIndex = 1
@@ -414,9 +413,9 @@ Public Class frmSounds
                 tvSounds.Nodes(9).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(9).Expand()
             Case 2
-                tvSounds.Nodes(9).Checked = False
-                tvSounds.Nodes(9).ImageIndex = 1
-                tvSounds.Nodes(9).SelectedImageIndex = 1
+                tvSounds.Nodes(9).Checked = True
+                tvSounds.Nodes(9).ImageIndex = 0
+                tvSounds.Nodes(9).SelectedImageIndex = 0
                 tvSounds.Nodes(9).FirstNode.Checked = False
                 tvSounds.Nodes(9).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(9).FirstNode.SelectedImageIndex = 1
@@ -450,9 +449,9 @@ Public Class frmSounds
                 tvSounds.Nodes(10).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(10).Expand()
             Case 2
-                tvSounds.Nodes(10).Checked = False
-                tvSounds.Nodes(10).ImageIndex = 1
-                tvSounds.Nodes(10).SelectedImageIndex = 1
+                tvSounds.Nodes(10).Checked = True
+                tvSounds.Nodes(10).ImageIndex = 0
+                tvSounds.Nodes(10).SelectedImageIndex = 0
                 tvSounds.Nodes(10).FirstNode.Checked = False
                 tvSounds.Nodes(10).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(10).FirstNode.SelectedImageIndex = 1
@@ -486,9 +485,9 @@ Public Class frmSounds
                 tvSounds.Nodes(11).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(11).Expand()
             Case 2
-                tvSounds.Nodes(11).Checked = False
-                tvSounds.Nodes(11).ImageIndex = 1
-                tvSounds.Nodes(11).SelectedImageIndex = 1
+                tvSounds.Nodes(11).Checked = True
+                tvSounds.Nodes(11).ImageIndex = 0
+                tvSounds.Nodes(11).SelectedImageIndex = 0
                 tvSounds.Nodes(11).FirstNode.Checked = False
                 tvSounds.Nodes(11).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(11).FirstNode.SelectedImageIndex = 1
@@ -522,9 +521,9 @@ Public Class frmSounds
                 tvSounds.Nodes(12).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(12).Expand()
             Case 2
-                tvSounds.Nodes(12).Checked = False
-                tvSounds.Nodes(12).ImageIndex = 1
-                tvSounds.Nodes(12).SelectedImageIndex = 1
+                tvSounds.Nodes(12).Checked = True
+                tvSounds.Nodes(12).ImageIndex = 0
+                tvSounds.Nodes(12).SelectedImageIndex = 0
                 tvSounds.Nodes(12).FirstNode.Checked = False
                 tvSounds.Nodes(12).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(12).FirstNode.SelectedImageIndex = 1
@@ -558,9 +557,9 @@ Public Class frmSounds
                 tvSounds.Nodes(13).FirstNode.NextNode.SelectedImageIndex = 1
                 tvSounds.Nodes(13).Expand()
             Case 2
-                tvSounds.Nodes(13).Checked = False
-                tvSounds.Nodes(13).ImageIndex = 1
-                tvSounds.Nodes(13).SelectedImageIndex = 1
+                tvSounds.Nodes(13).Checked = True
+                tvSounds.Nodes(13).ImageIndex = 0
+                tvSounds.Nodes(13).SelectedImageIndex = 0
                 tvSounds.Nodes(13).FirstNode.Checked = False
                 tvSounds.Nodes(13).FirstNode.ImageIndex = 1
                 tvSounds.Nodes(13).FirstNode.SelectedImageIndex = 1
