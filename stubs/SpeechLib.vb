@@ -304,8 +304,8 @@ Namespace SpeechLib
     ''' A context on the shared recognizer. The first one made starts the microphone: a background
     ''' thread reading lines from Console.In as it is then, until it ends. Each line goes to every
     ''' context still alive, and a context that is not disabled and has an active grammar phrase
-    ''' equal to the line raises Hypothesis, then Recognition, on the thread that made it (through
-    ''' its SynchronizationContext; with none, on the microphone thread).
+    ''' equal to the line raises Hypothesis, then Recognition, on the thread that made it (through a
+    ''' window of its own there, when that thread runs Windows Forms; else on the microphone thread).
     ''' </summary>
     Public Class SpSharedRecoContext
         Private Const MicrophoneStream As Integer = 1
@@ -314,7 +314,7 @@ Namespace SpeechLib
         Private Shared microphone As Thread
 
         Private ReadOnly grammars As New List(Of ISpeechRecoGrammar)
-        Private ReadOnly owner As SynchronizationContext
+        Private ReadOnly owner As Control
 
         Public Event Hypothesis(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Result As ISpeechRecoResult)
         Public Event Recognition(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal RecognitionType As SpeechRecognitionType, ByVal Result As ISpeechRecoResult)
@@ -322,7 +322,12 @@ Namespace SpeechLib
         Public Property State As SpeechRecoContextState = SpeechRecoContextState.SRCS_Enabled
 
         Public Sub New()
-            owner = SynchronizationContext.Current
+            ' Mono's WindowsFormsSynchronizationContext posts to the first thread that used it, so
+            ' the context keeps a window on its own thread to post to.
+            If SynchronizationContext.Current IsNot Nothing Then
+                owner = New Control()
+                owner.CreateControl()
+            End If
             SyncLock contexts
                 contexts.RemoveAll(Function(context) Not context.IsAlive)
                 contexts.Add(New WeakReference(Me))
@@ -383,8 +388,8 @@ Namespace SpeechLib
                 Return
             End If
             Try
-                owner.Post(Sub(unused) Hear(line, position), Nothing)
-            Catch ex As InvalidOperationException
+                owner.BeginInvoke(New Action(Sub() Hear(line, position)))
+            Catch ex As Exception
                 ' The thread that made the context has no message loop any more: nobody hears.
             End Try
         End Sub

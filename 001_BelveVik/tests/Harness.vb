@@ -49,6 +49,7 @@ Module Harness
                                      Pump(50)
                                      answerer.Dispose()
                                      If failures.Count > 0 Then Throw failures(0)
+                                     If answers.Count > 0 Then Throw New Exception("A message box that was answered did not show.")
                                  Catch ex As Exception
                                      failure = ex
                                  Finally
@@ -240,4 +241,9 @@ Module Harness
         Raise(list, "DoubleClick")
         Pump(100)
     End Sub
+
+    ''' <summary>How many of the buttons handed to Answer are still waiting for their message box.</summary>
+    Function Unanswered() As Integer
+        Return answers.Count
+    End Function
 End Module
