@@ -23,6 +23,16 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Start_TheComputerVoiceSpeaksItsGreeting()
+        Run(Sub()
+                File.WriteAllText(Path.Combine(Folder, "sounds.aini"), "Voice: Computer" & vbCrLf & "Hello: 1" & vbCrLf)
+                Start()
+                Assert.Contains(File.ReadAllLines(Path.Combine(Folder, "hal.aini"))(0), Said())
+                Assert.DoesNotContain("MediaFile:", Said())
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub VoiceCommands_PlayAllAndExit()
         Run(Sub()
                 Library(Song("Road Song", "The Band", "Rock"))
