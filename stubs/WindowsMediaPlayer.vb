@@ -405,13 +405,11 @@ Namespace WMPLib
         End Property
     End Class
 
-    ''' <summary>The drives named in WMP_CDROM_DRIVES, read once per process.</summary>
+    ''' <summary>The drives named in WMP_CDROM_DRIVES, read when the player is made.</summary>
     Public Class IWMPCdromCollection
-        Private Shared drives As List(Of IWMPCdrom)
+        Private ReadOnly drives As New List(Of IWMPCdrom)
 
         Friend Sub New()
-            If drives IsNot Nothing Then Return
-            drives = New List(Of IWMPCdrom)
             For Each part As String In If(Environment.GetEnvironmentVariable("WMP_CDROM_DRIVES"), "").Split(";"c)
                 Dim eq As Integer = part.IndexOf("="c)
                 If eq > 0 Then drives.Add(New IWMPCdrom(part.Substring(0, eq).Trim(), part.Substring(eq + 1).Trim()))
@@ -478,10 +476,11 @@ Namespace WMPLib
         Private Sub postTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles postTimer.Tick
             Do While posted.Count > 0
                 Dim e2 As Object = posted.Dequeue()
-                ' Handlers read the live state, so a state change is raised only while the live
-                ' state differs from the one last raised: Transitioning then Playing raise Playing once.
+                ' Handlers read the live state, so a state change is raised, with the live state,
+                ' only while it or the queued one differs from the one last raised: Transitioning
+                ' then Playing raise Playing once, also when the player was playing before.
                 If TypeOf e2 Is AxWMPLib._WMPOCXEvents_PlayStateChangeEvent Then
-                    If state = reported Then Continue Do
+                    If state = reported AndAlso DirectCast(e2, AxWMPLib._WMPOCXEvents_PlayStateChangeEvent).newState = reported Then Continue Do
                     reported = state
                     e2 = New AxWMPLib._WMPOCXEvents_PlayStateChangeEvent(state)
                 End If

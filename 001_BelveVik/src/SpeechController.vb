@@ -80,9 +80,10 @@ Err_Handler:
         Dim pPhrase As String
         pPhrase = Result.PhraseInfo.GetText(0, -1, True)
 
-        ' Drops everything up to the first space. With no space, IndexOf gives -1 and the whole
+        ' Drops the command string, everything up to the first space. The "Icon" questions are
+        ' written without it and are kept whole. With no space, IndexOf gives -1 and the whole
         ' phrase is kept.
-        If pCommandBl = True Then
+        If pCommandBl = True And Not pPhrase.StartsWith("Icon,") Then
             pPhrase = pPhrase.Substring(pPhrase.IndexOf(" ") + 1)
         End If
 

@@ -33,7 +33,7 @@ Public Class frmMissingInfo
         End If
 
         If genres.item(0) = "" Then
-            With mediaplayer.mediaCollection.getByAttribute("Artist", "")
+            With mediaplayer.mediaCollection.getByAttribute("Genre", "")
                 For a = 0 To (.count - 1)
                     pOrganze.appendItem(.item(a))
                 Next

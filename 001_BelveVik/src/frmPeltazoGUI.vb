@@ -1565,7 +1565,7 @@ g:      timer.Stop()
                         MediaPlayer.settings.volume = 20
 
                         If MediaPlayer.playState = WMPPlayState.wmppsPlaying Then
-                            Forms.voice.Speak(Me.lblTitle.Text & "by " & Me.lblArtist.Text)
+                            Forms.voice.Speak(Me.lblTitle.Text & " by " & Me.lblArtist.Text)
                         Else
                             Forms.voice.Speak("Nothing is currently playing.")
                         End If

@@ -45,7 +45,7 @@ Module graphics
             End If
 
             frmControl.Height = frmControl.Height + j
-            frmControl.Top = frmControl.Top - (j / 2)
+            frmControl.Top = frmLocation.Y - frmControl.Height / 2
 
             'pause
             For i = 0 To 3000
@@ -67,10 +67,10 @@ Module graphics
 
         If (frmControl.Height + j) > frmSize.Height Then
             frmControl.Height = frmSize.Height
+        Else
+            frmControl.Height = frmControl.Height + j
         End If
-
-        frmControl.Height = frmControl.Height + j
-        frmControl.Top = frmControl.Top - (j / 2)
+        frmControl.Top = frmLocation.Y - frmControl.Height / 2
 
         If frmControl.Height >= frmSize.Height Then
 

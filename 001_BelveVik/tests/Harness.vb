@@ -30,8 +30,6 @@ Module Harness
 
     Sub New()
         Console.SetIn(New Microphone())
-        ' Links and pages are handed to the desktop's opener; here that only echoes them.
-        Environment.SetEnvironmentVariable("BROWSER", "echo")
         AddHandler Application.ThreadException, Sub(s, e) failures.Add(e.Exception)
     End Sub
 
@@ -42,6 +40,8 @@ Module Harness
                                  Dim console0 As TextWriter = Console.Out
                                  Try
                                      Reset()
+                                     ' Under Mono a thread's timers fire only once it has a message queue.
+                                     Application.DoEvents()
                                      Dim answerer As New System.Windows.Forms.Timer With {.Interval = 50}
                                      AddHandler answerer.Tick, AddressOf AnswerMessageBox
                                      answerer.Start()
@@ -241,9 +241,4 @@ Module Harness
         Raise(list, "DoubleClick")
         Pump(100)
     End Sub
-
-    ''' <summary>How many of the buttons handed to Answer are still waiting for their message box.</summary>
-    Function Unanswered() As Integer
-        Return answers.Count
-    End Function
 End Module
