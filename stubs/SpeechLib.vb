@@ -1,7 +1,6 @@
 ' Stand-in for the Microsoft Speech API 5 type library (SpeechLib, sapi.dll). The voice writes what
 ' it speaks to standard output, one line per Speak. The shared recognizer's microphone is standard
-' input: each line typed is heard by every enabled context with an active grammar rule that can
-' say it.
+' input: each line typed is heard by every enabled context with an active grammar that holds it.
 Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports System.Xml
@@ -113,25 +112,12 @@ Namespace SpeechLib
     End Class
 
     ''' <summary>
-    ''' A grammar made by SpSharedRecoContext.CreateGrammar. It hears only the phrases of its
-    ''' active top-level rules, and none before a file is loaded and a rule is set active.
+    ''' A grammar made by SpSharedRecoContext.CreateGrammar. It hears the phrases of the file it
+    ''' loaded once its rules are set active.
     ''' </summary>
     Public Class ISpeechRecoGrammar
-        Private Const E_FAIL As Integer = &H80004005
-        Private Const E_INVALIDARG As Integer = &H80070057
-        Private Const E_FILENOTFOUND As Integer = &H80070002
-
-        ''' <summary>
-        ''' A top-level rule with every phrase it can say.
-        ''' </summary>
-        Private Class TopRule
-            Public Id As Integer
-            Public ActiveByDefault As Boolean
-            Public Active As Boolean
-            Public Phrases As List(Of String)
-        End Class
-
-        Private topRules As New List(Of TopRule)
+        Private phrases As New List(Of String)
+        Private active As Boolean
         Private ReadOnly pRules As New ISpeechGrammarRules()
 
         Friend Sub New()
@@ -144,122 +130,39 @@ Namespace SpeechLib
         End Property
 
         ''' <summary>
-        ''' Loads an XML grammar (GRAMMAR, RULE, P, L, O, RULEREF), replacing what was loaded. Any
-        ''' failure raises a COMException and leaves the grammar empty.
+        ''' Loads the phrases of an XML grammar: the text of each P element that holds only text. A
+        ''' missing or malformed file raises a COMException and leaves the grammar empty.
         ''' </summary>
         Public Sub CmdLoadFromFile(ByVal FileName As String, Optional ByVal LoadOption As SpeechLoadOption = SpeechLoadOption.SLOStatic)
-            topRules = New List(Of TopRule)
+            phrases = New List(Of String)
             Dim doc As New XmlDocument()
             Try
                 Using stream As New FileStream(FileName, FileMode.Open, FileAccess.Read)
                     doc.Load(stream)
                 End Using
-            Catch ex As XmlException
-                Throw New COMException("The grammar " & FileName & " is not well-formed XML: " & ex.Message, E_FAIL)
-            Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException OrElse TypeOf ex Is ArgumentException
-                Throw New COMException("Cannot open the grammar " & FileName & ": " & ex.Message, E_FILENOTFOUND)
+            Catch ex As Exception
+                Throw New COMException("Cannot load the grammar " & FileName & ": " & ex.Message, &H80004005)
             End Try
-            If doc.DocumentElement.Name.ToUpperInvariant() <> "GRAMMAR" Then
-                Throw New COMException("The grammar " & FileName & " has no GRAMMAR element.", E_FAIL)
-            End If
-
-            Dim named As New Dictionary(Of String, XmlElement)(StringComparer.OrdinalIgnoreCase)
-            For Each rule As XmlElement In doc.DocumentElement.SelectNodes("RULE")
-                If rule.HasAttribute("NAME") Then named(rule.GetAttribute("NAME")) = rule
+            For Each phrase As XmlElement In doc.SelectNodes("//P")
+                If phrase.ChildNodes.Cast(Of XmlNode).All(Function(n) n.NodeType = XmlNodeType.Text) AndAlso Normalize(phrase.InnerText) <> "" Then phrases.Add(Normalize(phrase.InnerText))
             Next
-
-            Dim loaded As New List(Of TopRule)
-            For Each rule As XmlElement In doc.DocumentElement.SelectNodes("RULE")
-                Dim topLevel As String = rule.GetAttribute("TOPLEVEL").ToUpperInvariant()
-                If topLevel = "" Then Continue For
-                Dim top As New TopRule()
-                top.ActiveByDefault = (topLevel = "ACTIVE")
-                If rule.HasAttribute("ID") AndAlso Not Integer.TryParse(rule.GetAttribute("ID"), top.Id) Then
-                    Throw New COMException("The rule ID " & rule.GetAttribute("ID") & " is not a number.", E_FAIL)
-                End If
-                top.Phrases = Sequence(rule, named, 0)
-                loaded.Add(top)
-            Next
-            topRules = loaded
         End Sub
 
         ''' <summary>
-        ''' Rule id 0 sets all top-level rules: active sets those marked TOPLEVEL="ACTIVE", inactive
-        ''' sets them all. Another id sets the top-level rule with that ID.
+        ''' Turns the grammar's rules on or off (the program sets rule id 0, all of them).
         ''' </summary>
         Public Sub CmdSetRuleIdState(ByVal RuleId As Integer, ByVal State As SpeechRuleState)
-            Dim found As Boolean = False
-            For Each top As TopRule In topRules
-                If (RuleId = 0 AndAlso (State = SpeechRuleState.SGDSInactive OrElse top.ActiveByDefault)) OrElse (RuleId <> 0 AndAlso top.Id = RuleId) Then
-                    top.Active = (State <> SpeechRuleState.SGDSInactive)
-                    found = True
-                End If
-            Next
-            If RuleId <> 0 AndAlso Not found Then
-                Throw New COMException("No top-level rule has the ID " & RuleId & ".", E_INVALIDARG)
-            End If
+            active = (State = SpeechRuleState.SGDSActive)
         End Sub
 
         ''' <summary>
-        ''' The phrase of an active rule that equals the words heard (ignoring case and extra
-        ''' spaces), as the grammar writes it, or Nothing.
+        ''' The phrase that equals the words heard (ignoring case and extra spaces), as the grammar
+        ''' writes it, or Nothing.
         ''' </summary>
         Friend Function Match(ByVal heard As String) As String
+            If Not active Then Return Nothing
             Dim words As String = Normalize(heard)
-            For Each top As TopRule In topRules
-                If Not top.Active Then Continue For
-                For Each phrase As String In top.Phrases
-                    If String.Equals(phrase, words, StringComparison.OrdinalIgnoreCase) Then Return phrase
-                Next
-            Next
-            Return Nothing
-        End Function
-
-        ''' <summary>
-        ''' The phrases a node's children say one after another.
-        ''' </summary>
-        Private Function Sequence(ByVal node As XmlNode, ByVal named As Dictionary(Of String, XmlElement), ByVal depth As Integer) As List(Of String)
-            Dim said As New List(Of String) From {""}
-            For Each child As XmlNode In node.ChildNodes
-                Dim parts As List(Of String)
-                If child.NodeType = XmlNodeType.Text OrElse child.NodeType = XmlNodeType.CDATA Then
-                    parts = New List(Of String) From {Normalize(child.Value)}
-                ElseIf child.NodeType = XmlNodeType.Element Then
-                    parts = Alternatives(child, named, depth + 1)
-                Else
-                    Continue For
-                End If
-                said = said.SelectMany(Function(before) parts.Select(Function(part) Normalize(before & " " & part))).ToList()
-            Next
-            Return said
-        End Function
-
-        ''' <summary>
-        ''' The phrases one element can say: L is a choice, O may be left out, RULEREF says the
-        ''' named rule, and any other element (P and the like) says its children in order.
-        ''' </summary>
-        Private Function Alternatives(ByVal element As XmlNode, ByVal named As Dictionary(Of String, XmlElement), ByVal depth As Integer) As List(Of String)
-            If depth > 100 Then Throw New COMException("The grammar's rules refer to each other without end.", E_FAIL)
-            Select Case element.Name.ToUpperInvariant()
-                Case "L", "LIST"
-                    Dim choice As New List(Of String)
-                    For Each child As XmlNode In element.ChildNodes
-                        If child.NodeType = XmlNodeType.Element Then choice.AddRange(Alternatives(child, named, depth + 1))
-                    Next
-                    Return choice
-                Case "O", "OPT"
-                    Dim maybe As List(Of String) = Sequence(element, named, depth)
-                    maybe.Add("")
-                    Return maybe
-                Case "RULEREF"
-                    Dim target As XmlElement = Nothing
-                    If Not named.TryGetValue(DirectCast(element, XmlElement).GetAttribute("NAME"), target) Then
-                        Throw New COMException("RULEREF names no rule of the grammar: " & element.OuterXml, E_FAIL)
-                    End If
-                    Return Sequence(target, named, depth)
-                Case Else
-                    Return Sequence(element, named, depth)
-            End Select
+            Return phrases.FirstOrDefault(Function(phrase) String.Equals(phrase, words, StringComparison.OrdinalIgnoreCase))
         End Function
 
         Private Shared Function Normalize(ByVal text As String) As String
