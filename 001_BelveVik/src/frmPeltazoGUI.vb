@@ -856,8 +856,8 @@ Public Class frmPeltazoGUI
         PlayList.Items.RemoveAt(PlayList.SelectedIndex)
         Me.PlayList.Refresh()
         If dexx <> 0 Then
-            Me.PlayList.SelectedIndex = dexx
-            MediaPlayer.currentPlaylist = MediaPlayer.mediaCollection.getAll()
+            Me.PlayList.SelectedIndex = dexx - 1
+            Me.MediaPlayer.currentPlaylist.removeItem(m)
         Else
             Me.MediaPlayer.currentPlaylist.removeItem(m)
         End If
@@ -958,6 +958,7 @@ Public Class frmPeltazoGUI
         PlayList.Width = 288
 
 
+        AlbumList.Visible = mnuAlbums.Checked
         Dim filter As Integer
         For filter = 0 To 2
             ' The first three items of the second main menu are taken as Songs, Artists and
@@ -1010,6 +1011,7 @@ Public Class frmPeltazoGUI
         SongList.Visible = False
         GenreList.Visible = False
         ArtistList.Visible = False
+        AlbumList.Visible = False
 
         PlayList.Left = 4
         PlayList.Width = 200
