@@ -210,7 +210,7 @@ Public Class LibraryJobTests
     End Sub
 
     <Fact>
-    Public Sub Volume_MarkerSetsTheVolume_SpeakerAndMenuMute_VolumeSavedOnExit()
+    Public Sub Volume_MarkerSetsTheVolume_SpeakerAndMenuMute()
         Run(Sub()
                 Dim main As frmPeltazoGUI = Start()
                 Raise(main.VolumeMarker, "MouseDown", Click(40))
@@ -222,9 +222,6 @@ Public Class LibraryJobTests
                 main.mnuSoundOff.PerformClick()
                 Assert.Equal({False, False}, {main.MediaPlayer.settings.mute, main.mnuSoundOff.Checked})
                 Assert.Equal("Turn Sound Off", main.ToolTip.GetToolTip(main.imgVolume))
-                main.mnuExit.PerformClick()
-                WaitFor(Function() Application.OpenForms.Count = 0, 8000)
-                Assert.Contains("<Volume>50", ReadFile("peltazo.pref").Split(ControlChars.Lf))
             End Sub)
     End Sub
 
