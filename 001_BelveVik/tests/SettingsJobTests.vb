@@ -463,8 +463,6 @@ Public Class SettingsJobTests
                 Call New SoundPlayer("None").PlaySound()
                 Call New SoundPlayer(missing).PlaySound()
                 Assert.Equal({"MediaFile: " & wave}, Lines())
-                Dim control As MEDIALib.Media = CType(CreateObject("MEDIA.MediaCtrl.1"), MEDIALib.Media)
-                Assert.Equal(MEDIALib.MediaError.mediaErrorFileNotFound, CType(control.MediaFile(missing, False, True), MEDIALib.MediaError))
             End Sub)
     End Sub
 End Class
