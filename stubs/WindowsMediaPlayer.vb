@@ -698,7 +698,6 @@ Namespace AxWMPLib
     ''' </summary>
     Public Class AxWindowsMediaPlayer
         Inherits Control
-        Implements System.ComponentModel.ISupportInitialize
 
         Private Shared ReadOnly library As New WMPLib.IWMPMediaCollection
         Private Shared ReadOnly playlists As New WMPLib.IWMPPlaylistCollection
@@ -719,12 +718,6 @@ Namespace AxWMPLib
                 discs.Add(drives.item(i).Signature())
             Next
             discTimer.Enabled = drives.count > 0
-        End Sub
-
-        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
 
         Friend Sub Raise(ByVal e As Object)
