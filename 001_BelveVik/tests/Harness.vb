@@ -234,6 +234,11 @@ Module Harness
         method.Invoke(target, {args})
     End Sub
 
+    ''' <summary>A left click at x in a control.</summary>
+    Function ClickAt(ByVal x As Integer) As MouseEventArgs
+        Return New MouseEventArgs(MouseButtons.Left, 1, x, 2, 0)
+    End Function
+
     ''' <summary>Double-clicks the list's row with this text.</summary>
     Sub DoubleClickRow(ByVal list As ListBox, ByVal text As String)
         list.SelectedIndex = -1

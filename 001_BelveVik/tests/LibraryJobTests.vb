@@ -13,10 +13,6 @@ Public Class LibraryJobTests
         Return Enumerable.Range(0, all.count).Select(Function(i) all.Item(i).name).OrderBy(Function(t) t, StringComparer.Ordinal).ToArray()
     End Function
 
-    Private Shared Function Click(ByVal x As Integer, Optional ByVal y As Integer = 2) As MouseEventArgs
-        Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
-    End Function
-
     ''' <summary>
     ''' Once the folder dialog that Browse shows is up, opens My Computer and its drives in the
     ''' dialog's tree, chooses folder there and clicks OK.
@@ -151,7 +147,7 @@ Public Class LibraryJobTests
                 Library(Song("Road Song", "The Band", "Rock", seconds:=66), Song("Blue", "Miles", "Jazz", seconds:=30), Song("Train", "The Band", "Jazz", seconds:=30))
                 Dim main As frmPeltazoGUI = Start()
                 main.mnuPlayAll.PerformClick()
-                Raise(main.PlayList, "MouseMove", Click(5))
+                Raise(main.PlayList, "MouseMove", ClickAt(5))
                 Raise(main.PlayList, "MouseHover")
                 Assert.Equal("Genre: Rock" & vbCrLf & "Artist: The Band" & vbCrLf & "Length: 01:05" & vbCrLf, main.ToolTip.GetToolTip(main.PlayList))
                 main.PlayList.SelectedIndex = 2
@@ -187,7 +183,7 @@ Public Class LibraryJobTests
                 Raise(main.cmdPrev, "Click")
                 WaitFor(Function() main.lblTitle.Text = "One")
                 Dim box As PictureBox = main.Slider.sliderBox
-                Raise(box, "MouseDown", Click((box.Width - main.Slider.sliderBar.Width) \ 2))
+                Raise(box, "MouseDown", ClickAt((box.Width - main.Slider.sliderBar.Width) \ 2))
                 Assert.InRange(main.MediaPlayer.controls.currentPosition, 19.5, 21.0)
                 WaitFor(Function() main.lblDuration.Text = "00:20" OrElse main.lblDuration.Text = "00:21")
                 Raise(main.cmdStop, "Click")
@@ -213,7 +209,7 @@ Public Class LibraryJobTests
     Public Sub Volume_MarkerSetsTheVolume_SpeakerAndMenuMute()
         Run(Sub()
                 Dim main As frmPeltazoGUI = Start()
-                Raise(main.VolumeMarker, "MouseDown", Click(40))
+                Raise(main.VolumeMarker, "MouseDown", ClickAt(40))
                 Assert.Equal(50, main.MediaPlayer.settings.volume)
                 Assert.Equal(40, main.VolumeMarker.VolumeBar.Left)
                 Raise(main.imgVolume, "Click")

@@ -12,11 +12,6 @@ Public Class SettingsJobTests
         Return Said().Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
-    ''' <summary>A left click at x in a control.</summary>
-    Private Shared Function ClickAt(ByVal x As Integer) As MouseEventArgs
-        Return New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0)
-    End Function
-
     ''' <summary>The tree node of an event in frmSounds, or its Formal or Casual child.</summary>
     Private Shared Function SoundNode(ByVal sounds As frmSounds, ByVal eventName As String, Optional ByVal choice As String = Nothing) As TreeNode
         Dim node As TreeNode = sounds.tvSounds.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = eventName)
