@@ -477,52 +477,19 @@ Public Class frmPeltazoGUI
     End Sub
 
     ''' <summary>
-    ''' Shows genre, artist and length for the play-list row under the pointer. The row is estimated
-    ''' from the last mouseY recorded by PlayList_MouseMove.
+    ''' Shows genre, artist and length for the play-list row under the pointer. The row is found
+    ''' from the last mouseY recorded by PlayList_MouseMove, the item height and the top index.
     ''' </summary>
     Private Sub PlayList_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlayList.MouseHover
 
         ToolTip.RemoveAll()
 
 
-        'I guess because I use these values for Integers, my math isn't rounding
-        Dim row As Double = ((mouseY \ PlayList.Font.Size) * 0.6) + PlayList.TopIndex
-
-        ' The steps below round row up to a whole number: any non-zero digits after the decimal
-        ' point add one. With a font size of 10, mouseY 50 gives 50 \ 10 = 5, then 5 * 0.6 = 3, so
-        ' row 3. mouseY 60 gives 3.6, so row 4. The \ operator rounds both operands to whole
-        ' numbers before dividing.
-        Dim rowText As String = row.ToString
-        Dim decimalText As String
-        Dim decimalInt As Integer
-        Dim rowTextNonDecimal As String
-        Dim rowIntNonDecimal As Integer
-
-        If rowText.IndexOf(".") = -1 Then
-            decimalInt = 0
-        Else
-            decimalText = rowText.Substring(rowText.IndexOf(".") + 1)
-            decimalInt = CType(decimalText, Integer)
-        End If
-        ' With no decimal point, IndexOf returns -1 and this yields an empty string, so the whole
-        ' text is parsed below instead.
-        rowTextNonDecimal = rowText.Substring(0, rowText.IndexOf(".") + 1)
-
-        If rowTextNonDecimal = "" Then
-            rowIntNonDecimal = CType(rowText, Integer)
-        Else
-            rowIntNonDecimal = CType(rowTextNonDecimal, Integer)
-        End If
-
-        If decimalInt > 0 Then
-            rowIntNonDecimal = rowIntNonDecimal + 1
-        End If
-
-        row = rowIntNonDecimal
+        Dim row As Integer = (mouseY \ PlayList.ItemHeight) + PlayList.TopIndex
 
         ' Rows past the item count leave without a tooltip. From here on, lookup errors are
         ' skipped and leave those fields empty in the tooltip.
-        If row > PlayList.Items.Count Then Exit Sub
+        If row >= PlayList.Items.Count Then Exit Sub
         On Error Resume Next
         Dim Genre, Artist, Length As String
         Genre = MediaPlayer.currentPlaylist.item(row).getItemInfo("Genre")
@@ -2188,6 +2155,8 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
         excludedform.Show()
         Me.Cursor = Cursors.Default
         excludedform.Focus()
+        ' The clicked control lets go of the mouse, so clicks on the notice reach the notice.
+        CType(sender, Control).Capture = False
 
         While excludedform.Visible = True
             Application.DoEvents()

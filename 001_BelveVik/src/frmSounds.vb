@@ -624,8 +624,8 @@ Public Class frmSounds
                     If calc = 0 Then
                         pVariables.setp_Hello("None")
                     Else
-                        ' SongPath gets the node index. Its formal or casual folder comes from the
-                        ' selected node, not from node i.
+                        ' SongPath gets the node index, and its formal or casual folder comes
+                        ' from node i.
                         pVariables.setp_Hello(SongPath(i))
                     End If
                 Case 2
@@ -737,7 +737,7 @@ Public Class frmSounds
             generateVoice(eventIndex)
             Exit Sub
         End If
-        Dim ass As String = SongPath(eventIndex)
+        Dim ass As String = SongPath(eventIndex, tvSounds.SelectedNode)
         Dim mPlayer As New SoundPlayer(ass)
         mPlayer.PlaySound()
     End Sub
@@ -894,26 +894,27 @@ Public Class frmSounds
     ''' Builds the wav path for event k under the current voice. For example, voice "Alex", formal
     ''' and k = 0 give StartupPath\sounds\Alex\formal\Hello.wav.
     ''' </summary>
-    Private Function SongPath(ByVal k As Integer)
+    Private Function SongPath(ByVal k As Integer, Optional ByVal levelNode As TreeNode = Nothing)
         ' pVariables.Voice is used as a folder name as it stands, so the folder under sounds must
         ' match the voice name exactly.
         Dim path As String = Application.StartupPath & "\sounds\" & pVariables.get_Voice() & "\"
         Dim ret As Object
         Dim [type] As String
-        ' The folder type is read from the selected node. A top-level node uses its first child's
-        ' check, and a child node uses its position, where 0 means formal.
-        If tvSounds.SelectedNode.Parent Is Nothing Then
-            If tvSounds.SelectedNode.FirstNode.Checked = True Then
+        ' The folder type is read from levelNode, node k unless given. A top-level node uses its
+        ' first child's check, and a child node uses its position, where 0 means formal.
+        If levelNode Is Nothing Then levelNode = tvSounds.Nodes(k)
+        If levelNode.Parent Is Nothing Then
+            If levelNode.FirstNode.Checked = True Then
                 [type] = "formal"
             Else
-                [type] = "casual"
+                [type] = "Casual"
             End If
         Else
             ' This relies on Formal being child 0.
-            If tvSounds.SelectedNode.Index = 0 Then
+            If levelNode.Index = 0 Then
                 [type] = "formal"
             Else
-                [type] = "casual"
+                [type] = "Casual"
             End If
         End If
         ' k must be 0 to 13. Any other value leaves ret as Nothing, and that is what the function
@@ -922,7 +923,7 @@ Public Class frmSounds
             Case 0
                 ret = path & [type] & "\Hello.wav"
             Case 1
-                ret = path & [type] & "\Goodbye.wav"
+                ret = path & [type] & "\GoodBye.wav"
             Case 2
                 ret = path & [type] & "\SongNotFound.wav"
             Case 3

@@ -150,6 +150,12 @@ Public Class LibraryJobTests
                 Raise(main.PlayList, "MouseMove", ClickAt(5))
                 Raise(main.PlayList, "MouseHover")
                 Assert.Equal("Genre: Rock" & vbCrLf & "Artist: The Band" & vbCrLf & "Length: 01:05" & vbCrLf, main.ToolTip.GetToolTip(main.PlayList))
+                Raise(main.PlayList, "MouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, main.PlayList.ItemHeight * 3 \ 2, 0))
+                Raise(main.PlayList, "MouseHover")
+                Assert.StartsWith("Genre: Jazz" & vbCrLf & "Artist: Miles", main.ToolTip.GetToolTip(main.PlayList))
+                Raise(main.PlayList, "MouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, main.PlayList.ItemHeight * 7 \ 2, 0))
+                Raise(main.PlayList, "MouseHover")
+                Assert.Equal("", main.ToolTip.GetToolTip(main.PlayList))
                 main.PlayList.SelectedIndex = 2
                 main.rmnuPLplay.PerformClick()
                 WaitFor(Function() main.lblTitle.Text = "Train")

@@ -219,7 +219,9 @@ Public Class SettingsJobTests
                     notice.ckSuppress.Checked = True
                     notice.cmdOK.PerformClick()
                 End Sub)
+                main.notifyExcludedMedia.Capture = True
                 Raise(main.notifyExcludedMedia, "Click")
+                Assert.False(main.notifyExcludedMedia.Capture)
                 Assert.False(main.notifyExcludedMedia.Visible)
                 Assert.Contains("<SuppressExcluded>True", ReadFile("peltazo.pref"))
                 Assert.Empty(Application.OpenForms.OfType(Of frmMissingInfo))
@@ -316,6 +318,7 @@ Public Class SettingsJobTests
                 Assert.Contains("Paused: 0", saved)
                 Assert.Contains("Okay: 2", saved)
                 Assert.Contains("Hello: 1", saved)
+                Assert.Equal(Folder & "\sounds\Buttercup\Casual\Okay.wav", pVariables.getp_Okay())
             End Sub)
     End Sub
 
@@ -328,10 +331,13 @@ Public Class SettingsJobTests
                 sounds.tvSounds.SelectedNode = SoundNode(sounds, "Next")
                 sounds.cmdPlay.PerformClick()
                 Assert.Equal("MediaFile: " & Folder & "\sounds\Buttercup\formal\Next.wav", Lines().Last())
+                sounds.tvSounds.SelectedNode = SoundNode(sounds, "Goodbye", "Casual")
+                sounds.cmdPlay.PerformClick()
+                Assert.True(File.Exists(Lines().Last().Substring(11).Replace("\", "/")))
                 sounds.rbAlex.Checked = True
                 sounds.tvSounds.SelectedNode = SoundNode(sounds, "Next", "Casual")
                 sounds.cmdPlay.PerformClick()
-                Assert.Equal("MediaFile: " & Folder & "\sounds\Alex\casual\Next.wav", Lines().Last())
+                Assert.Equal("MediaFile: " & Folder & "\sounds\Alex\Casual\Next.wav", Lines().Last())
                 sounds.rbComp.Checked = True
                 sounds.cmdPlay.PerformClick()
                 Assert.Equal("Next song.", Lines().Last())
