@@ -80,11 +80,11 @@ Err_Handler:
         Dim pPhrase As String
         pPhrase = Result.PhraseInfo.GetText(0, -1, True)
 
-        ' Drops the command string, everything up to the first space. The "Icon" questions are
-        ' written without it and are kept whole. With no space, IndexOf gives -1 and the whole
-        ' phrase is kept.
+        ' Drops the command string and the space after it: with "Hey Computer", "Hey Computer
+        ' Play All" gives "Play All". The "Icon" questions are written without it and are kept
+        ' whole.
         If pCommandBl = True And Not pPhrase.StartsWith("Icon,") Then
-            pPhrase = pPhrase.Substring(pPhrase.IndexOf(" ") + 1)
+            pPhrase = pPhrase.Substring(Len(pVariables.getCommandString()) + 1)
         End If
 
         ' Each offset is the keyword plus one space: "Genre Jazz" gives "Jazz". A bare keyword

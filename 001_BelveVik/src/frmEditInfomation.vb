@@ -133,9 +133,13 @@ Public Class frmEditInfomation
         media.setItemInfo("Artist", txtArtist.Text)
         media.setItemInfo("Title", txtTitle.Text)
         media.setItemInfo("Genre", txtGenre.Text)
-        ' The "<Yes>" marker is always written. An empty nickname is stored as "<Yes>" alone, and
-        ' loadInformation reads it back as an empty box.
-        media.setItemInfo("Subtitle", "<Yes>" + txtNickName.Text)
+        ' The "<Yes>" marker is written only with a nickname. An empty box stores an empty
+        ' subtitle, so the song keeps its title in the grammar.
+        If txtNickName.Text = "" Then
+            media.setItemInfo("Subtitle", "")
+        Else
+            media.setItemInfo("Subtitle", "<Yes>" + txtNickName.Text)
+        End If
         media.setItemInfo("Album", txtAlbum.Text)
         If txtTitle.Text <> originalTitle Then
             'The user is changing the name and needs an updating of a listbox

@@ -199,12 +199,6 @@ Public Class frmPeltazoGUI
 
         Com.loadAIEKONpref()
 
-        If pVariables.getCommandString() = "" Or pVariables.getCommandString() Is Nothing Then
-            SpeechController.setCommandBool(False)
-        Else
-            SpeechController.setCommandBool(True)
-        End If
-
 
         Com.getSoundPreferences()
 
@@ -281,6 +275,11 @@ Public Class frmPeltazoGUI
         pVariables.set_SpeechController(Me.SpeechController)
         pVariables.setPlayList(Me.PlayList)
         Forms.frmPeltazo = Me
+        If pVariables.getCommandString() = "" Or pVariables.getCommandString() Is Nothing Then
+            SpeechController.setCommandBool(False)
+        Else
+            SpeechController.setCommandBool(True)
+        End If
         VolumeMarker.changeVolume(pVariables.get_VolumeLevel())
         VolumeMarker.Refresh()
         ' shuffle also writes the value back to pVariables, so reapplying the saved value leaves
@@ -2078,7 +2077,7 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
 
     ''' <summary>
     ''' Defaults are written and read back before loadLocalPreferences applies them, so the running
-    ''' form matches the stored preferences.
+    ''' form matches the stored preferences. The grammar is then rewritten with them.
     ''' </summary>
     Private Sub mnuRestorePref_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRestorePref.Click
         pVariables.setOpacity(0)
@@ -2097,6 +2096,10 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
         Com.loadAIEKONpref()
 
         loadLocalPreferences()
+        Dim mnuffm As New frmPeltazoGUI
+        Com.writeGrammar(mnuffm.MediaPlayer, pVariables.getNickname())
+        SpeechController.DisableSpeech()
+        SpeechController.InitializeSpeech()
         Dim arr As ArrayList = Com.getExcludedArray()
         If arr.Count > 0 And pVariables.getpSuppressExcludedNotification() = False Then
             Me.notifyExcludedMedia.Visible = True

@@ -177,12 +177,12 @@ Public Class SettingsJobTests
     Public Sub VoiceCommands_WithCommandString()
         Run(Sub()
                 Library(Song("Road Song", "The Band", "Rock"))
-                WritePref("<CommandString>Computer")
+                WritePref("<CommandString>Hey Computer")
                 Dim main As frmPeltazoGUI = Start()
-                Assert.Contains("<P>Computer Play</P>", ReadFile("grammar.xml"))
-                Say(main, "Computer Find Road Song")
+                Assert.Contains("<P>Hey Computer Play</P>", ReadFile("grammar.xml"))
+                Say(main, "Hey Computer Find Road Song")
                 WaitFor(Function() main.lblStatus.Text = "Playing" AndAlso main.lblTitle.Text = "Road Song")
-                Say(main, "Computer Pause")
+                Say(main, "Hey Computer Pause")
                 WaitFor(Function() main.lblStatus.Text = "Paused")
                 Say(main, "Icon, what's your status?")
                 Assert.Equal("I am Paused", Lines().Last())
@@ -260,6 +260,7 @@ Public Class SettingsJobTests
                 Assert.Contains("Bad Title", main.SongList.Items.Cast(Of String))
                 list.cmdOK.PerformClick()
                 Assert.Equal("", ReadFile("excludedMedia.aini"))
+                Assert.Contains("<P>Find Bad Title</P>", ReadFile("grammar.xml"))
             End Sub)
     End Sub
 
@@ -297,6 +298,13 @@ Public Class SettingsJobTests
                 Assert.Contains("<P>Computer Find Road Song</P>", ReadFile("grammar.xml"))
                 Assert.Equal(0.7, main.Opacity, 2)
                 Assert.True(main.MenuItem6.Enabled)
+                WhenShown(Of frmOptions)(Sub(options)
+                    options.txtCommand.Text = ""
+                    options.cmdOK.PerformClick()
+                End Sub)
+                main.MenuItem6.PerformClick()
+                Say(main, "Artist The Band")
+                Assert.Equal("Artist", main.SpeechController.getCommandType())
             End Sub)
     End Sub
 
@@ -372,6 +380,7 @@ Public Class SettingsJobTests
     Public Sub RestorePreferences_WritesTheDefaults()
         Run(Sub()
                 WritePref("<Opacity>30", "<Volume>40", "<Shuffle>True", "<CommandString>Computer")
+                Library(Song("Road Song", "The Band", "Rock"))
                 Dim main As frmPeltazoGUI = Start()
                 main.mnuRestorePref.PerformClick()
                 Dim restored As String = ReadFile("peltazo.pref")
@@ -380,6 +389,8 @@ Public Class SettingsJobTests
                 Assert.Equal("Preferences have been reset.", Lines().Last())
                 Assert.Equal(1.0, main.Opacity, 2)
                 Assert.False(main.mnuShuffle.Checked)
+                Say(main, "Artist The Band")
+                Assert.Equal("The Band", main.SpeechController.getPhrase())
             End Sub)
     End Sub
 
