@@ -10,8 +10,8 @@ Module Com
     ''' entry i of one is the name of the track whose source URL is entry i of the other. Both files
     ''' are written and read back in that same order.
     ''' </summary>
-    Private excludedArray As ArrayList
-    Private sourceArray As ArrayList
+    Private excludedArray As New ArrayList
+    Private sourceArray As New ArrayList
     ''' <summary>
     ''' Holds only what was last passed to setFormFocus; nothing else in this module assigns it.
     ''' </summary>
@@ -32,11 +32,12 @@ Module Com
     Sub loadAIEKONpref()
         'loads the PELTAZO.pref file and saves the information in the pVariables class
         appPath = Application.StartupPath
+        Dim sr As IO.StreamReader = Nothing
 
         Try
             'Create a new instance of the StreamReader class and 
             'call it sr.
-            Dim sr As IO.StreamReader = New IO.StreamReader(appPath + "\peltazo.pref")
+            sr = New IO.StreamReader(appPath + "\peltazo.pref")
             'keep reading till end of file
             Dim line As String
             Dim title As String
@@ -92,6 +93,8 @@ Module Com
             Loop Until line Is Nothing
             sr.Close()
         Catch E As Exception
+            ' A line that fails mid-file leaves the file open; it is closed here.
+            If Not sr Is Nothing Then sr.Close()
             ' Let the user know what went wrong.
             MsgBox("The file could not be read: " & vbCrLf & E.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -149,9 +152,10 @@ Module Com
         frmUpdate.Show()
         frmUpdate.Refresh()
         Application.DoEvents()
+        Dim sr As IO.StreamWriter = Nothing
 
         Try
-            Dim sr As New IO.StreamWriter(Application.StartupPath & "\grammar.xml")
+            sr = New IO.StreamWriter(Application.StartupPath & "\grammar.xml")
             sr.WriteLine("<GRAMMAR>")
             sr.WriteLine() 'Header
             ' The active top-level rule only refers to ListItemsRule, so every <P> inside the <L>
@@ -352,6 +356,8 @@ Module Com
 
 
         Catch E As Exception
+            ' The file being written when the error came is closed, so it is not left locked.
+            If Not sr Is Nothing Then sr.Close()
 
             ' Let the user know what went wrong.
             MsgBox("Grammar could not be written!" & vbCrLf & E.Message, MsgBoxStyle.Exclamation)
@@ -365,7 +371,8 @@ Module Com
 
 
     ''' <summary>
-    ''' Returns the in-memory list when it has entries, otherwise loads it from excludedmedia.aini.
+    ''' Returns the in-memory list when it has entries, otherwise loads it from excludedmedia.aini;
+    ''' a file that cannot be read gives an empty list.
     ''' Windows file names ignore case, so this is the same file that writeGrammar writes as
     ''' excludedMedia.aini.
     ''' </summary>
@@ -373,10 +380,11 @@ Module Com
         'Returns the list of files that did not meet certain criteria for speech recgnition
         GoTo L1
 ' The GoTo above skips this reset on entry. Any error after the On Error line, such as a missing
-' file or a list that writeGrammar never created, jumps here. It replaces the list with an empty
-' one, which drops any lines read before the error, and then tries again.
+' file, jumps here. It replaces the list with an empty one, which drops any lines read before the
+' error, and returns it.
 L0:
         excludedArray = New ArrayList
+        Return excludedArray
 L1:
         On Error GoTo L0
         ' An empty list always triggers a read, so when no tracks were excluded the empty file is
@@ -409,6 +417,7 @@ L1:
         GoTo L1
 L0:
         sourceArray = New ArrayList
+        Return sourceArray
 L1:
         On Error GoTo L0
         If sourceArray.Count = 0 Then

@@ -16,12 +16,15 @@ Public Class SliderControl
 	Private xPos As Integer
 	Private xMove As Double
 	Private DragMove As Boolean
+	' Where the pointer pressed the bar, in the bar's own coordinates.
+	Private pX As Single
 
 	Private Sub sliderBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sliderBox.MouseDown
 		' A click puts the bar at the pointer, and its share of the free track becomes that
 		' share of vMax. With sliderBox 300 wide and the bar 20 wide, Left 140 gives 140 / 280
-		' = 0.5 of the duration.
+		' = 0.5 of the duration. Past the free track the bar stops at its end.
 		sliderBar.Left = e.X
+		If sliderBar.Left > sliderBox.Width - sliderBar.Width Then sliderBar.Left = sliderBox.Width - sliderBar.Width
 		' Change the physical position
 		pMediaPlayer.controls.currentPosition = (sliderBar.Left / (sliderBox.Width - sliderBar.Width)) * vMax
 
@@ -109,15 +112,15 @@ Err_Handler:
 
 	Public Function eventStart()
 		On Error GoTo Err_Handler
-		' Pixels per second of media. With the control 400 wide, the bar 20 wide and a
+		' Pixels per second of media. With sliderBox 400 wide, the bar 20 wide and a
 		' duration of 190, xMove is 2.
 		vMax = pMediaPlayer.currentMedia.duration
 		vMin = 0
 
 		' Calibration of position
-		' Me.Width - sliderBar.Width = the max length of the slider
+		' sliderBox.Width - sliderBar.Width = the max length of the slider, as the mouse handlers take it
 		' media.duration = number of maximum value
-		xMove = (Me.Width - sliderBar.Width) / pMediaPlayer.currentMedia.duration
+		xMove = (sliderBox.Width - sliderBar.Width) / pMediaPlayer.currentMedia.duration
 		Timer.Start()
 		Exit Function
 Err_Handler:
@@ -150,8 +153,8 @@ Err_Handler:
 
 	Private Sub Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer.Tick
 		' A zero duration makes the scale infinite, so the tick is skipped rather than setting
-		' Left from it.
-		If Double.IsInfinity(xMove) = True Then Exit Sub
+		' Left from it. A bar held by the pointer stays where it is held.
+		If Double.IsInfinity(xMove) = True Or DragMove = True Then Exit Sub
 		sliderBar.Left = pMediaPlayer.controls.currentPosition * xMove
 		Refresh()
 	End Sub
@@ -169,7 +172,6 @@ Err_Handler:
 	End Sub
 
 	Private Sub sliderBar_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sliderBar.MouseMove
-		Static pX As Single
 		If DragMove = True Then
 			' The clamp runs before the step, so the bar can pass an end during a drag;
 			' MouseUp clamps it again.
@@ -181,5 +183,6 @@ Err_Handler:
 
 	Private Sub sliderBar_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sliderBar.MouseDown
 		DragMove = True
+		pX = e.X
 	End Sub
 End Class

@@ -10,6 +10,8 @@ Public Class VolumeMarker
 
     'moving volume check
     Private dragMove As Boolean
+    ' Where the pointer pressed the bar, in the bar's own coordinates.
+    Private pX As Single
 
     Public Event valueChanged()
 
@@ -68,7 +70,6 @@ Public Class VolumeMarker
     End Sub
 
     Private Sub VolumeBar_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VolumeBar.MouseMove
-        Static pX As Single
         If dragMove = True Then
             If VolumeBar.Left < 1 Then VolumeBar.Left = 0
             If VolumeBar.Left > 88 - VolumeBar.Width Then VolumeBar.Left = 88 - VolumeBar.Width
@@ -78,11 +79,12 @@ Public Class VolumeMarker
 
     Private Sub VolumeBar_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VolumeBar.MouseDown
         dragMove = True
+        pX = e.X
     End Sub
 
     Private Sub VolumeBar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VolumeBar.MouseUp
         If VolumeBar.Left < 1 Then VolumeBar.Left = 0
-        If VolumeBar.Left > 88 Then
+        If VolumeBar.Left > 88 - VolumeBar.Width Then
             VolumeBar.Left = 88 - VolumeBar.Width
             pMediaPlayer.settings.volume = 100
             pVariables.set_VolumeLevel(100)
@@ -93,5 +95,7 @@ Public Class VolumeMarker
             pVariables.set_VolumeLevel(((VolumeBar.Left + VolumeBar.Width / 2) * 1.25))
             dragMove = False
         End If
+        ' As after a click, the main window saves the new volume on exit.
+        RaiseEvent valueChanged()
     End Sub
 End Class

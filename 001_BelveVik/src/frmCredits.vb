@@ -1,7 +1,7 @@
 Public Class frmCredits
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Dim x As New frmPeltazoGUI
+        Dim x As frmPeltazoGUI = Forms.frmPeltazo
         setFormFocus(x)
         Me.Close()
     End Sub

@@ -144,11 +144,11 @@ Public Class frmEditInfomation
         If txtTitle.Text <> originalTitle Then
             'The user is changing the name and needs an updating of a listbox
             With Forms.frmPeltazo
-                ' The old title must be in SongList, or RemoveAt gets -1 and raises an error. The
-                ' new title is added only when it is missing, so two songs renamed alike leave one
-                ' list entry.
+                ' SongList holds one entry per song, as loadSongList fills it, so the song's entry
+                ' under the old title goes and one under the new title comes, also when another
+                ' song has either title.
                 .SongList.Items.RemoveAt(.SongList.Items.IndexOf(originalTitle))
-                If .SongList.Items.Contains(txtTitle.Text) = False Then .SongList.Items.Add(txtTitle.Text)
+                .SongList.Items.Add(txtTitle.Text)
             End With
         End If
         Me.Close()
@@ -178,7 +178,7 @@ Public Class frmEditInfomation
         End If
     End Function
 
-    Private Sub txtArtist_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtArtist_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtArtist.KeyDown
         'This function exists for accessibility
         '****************************
         'sender is the object sending a query.
@@ -239,7 +239,7 @@ Public Class frmEditInfomation
         End If
     End Sub
 
-    Private Sub txtGenre_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtGenre_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtGenre.KeyDown
         'This exists for accessibility and speed
         '*****************************
         'sender contains an object that queries this subroutine

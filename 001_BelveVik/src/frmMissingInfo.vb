@@ -128,6 +128,8 @@ Public Class frmMissingInfo
     End Sub
     Private Sub loadEditInfo()
 
+        ' With no title chosen there is nothing to edit.
+        If lstTitle.SelectedItem Is Nothing Then Exit Sub
         Dim frmLoading As New frmEditInfomation
 
         iMedia = iMediaPlayer.mediaCollection.getByName(lstTitle.SelectedItem)(0)

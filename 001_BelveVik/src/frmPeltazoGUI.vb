@@ -458,6 +458,9 @@ Public Class frmPeltazoGUI
 
         Dim mnuffm As New frmPeltazoGUI
         Com.writeGrammar(mnuffm.MediaPlayer, pVariables.getNickname())
+        ' The spare window, never shown, only lends its player, which writeGrammar has started
+        ' on the library; it is let go here.
+        mnuffm.Dispose()
         ' Same grammar rewrite then speech restart sequence as at load.
         SpeechController.DisableSpeech()
         SpeechController.InitializeSpeech()
@@ -560,6 +563,8 @@ Public Class frmPeltazoGUI
             MediaPlayer.controls.currentItem = pVariables.getCurrentSong()
             MediaPlayer.controls.currentPosition = pVariables.getCurrentMarker()
             play()
+            ' Resumed once; a later visit that stores nothing leaves playback as it is.
+            pVariables.setContinuePlaying(False)
         End If
 
         frmOptionsIsActive = False
@@ -2098,6 +2103,9 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
         loadLocalPreferences()
         Dim mnuffm As New frmPeltazoGUI
         Com.writeGrammar(mnuffm.MediaPlayer, pVariables.getNickname())
+        ' The spare window, never shown, only lends its player, which writeGrammar has started
+        ' on the library; it is let go here.
+        mnuffm.Dispose()
         SpeechController.DisableSpeech()
         SpeechController.InitializeSpeech()
         Dim arr As ArrayList = Com.getExcludedArray()

@@ -35,6 +35,7 @@ Module graphics
         frmLocation.Y = frmLocation.Y + frmSize.Height / 2
 
         frmControl.Top = frmLocation.Y
+        frmControl.Left = frmLocation.X
         frmControl.Width = frmSize.Width
 
         Dim i As Integer

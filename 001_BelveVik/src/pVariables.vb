@@ -595,13 +595,15 @@ Module pVariables
     End Sub
 
     ''' <summary>
-    ''' Only pausePlaybackandStore changes this, and only to True; nothing in this module sets it
-    ''' back to False.
+    ''' pausePlaybackandStore sets this to True; it is set back to False once playback has resumed.
     ''' </summary>
     Dim continuePlaying As Boolean
     Public Function getContinuePlaying() As Boolean
         Return continuePlaying
     End Function
+    Public Sub setContinuePlaying(ByVal value As Boolean)
+        continuePlaying = value
+    End Sub
 
 #End Region
 
@@ -690,7 +692,7 @@ Module pVariables
     ''' NullReferenceException.
     ''' </summary>
     Public Sub pausePlaybackandStore()
-        Dim gui As New frmPeltazoGUI
+        Dim gui As frmPeltazoGUI = Forms.frmPeltazo
         If ctl_Playlist.Items.Count > 0 Then
 
             gui.pause()

@@ -170,6 +170,10 @@ Public Class LibraryJobTests
                 main.rmnuPLedit.PerformClick()
                 Dim edit As frmEditInfomation = Open(Of frmEditInfomation)()
                 Assert.Equal({"Blue", "Miles", "Jazz"}, {edit.txtTitle.Text, edit.txtArtist.Text, edit.txtGenre.Text})
+                ' Renamed after another song, it keeps its own row in the song list.
+                edit.txtTitle.Text = "Train"
+                edit.cmdOK.PerformClick()
+                Assert.Equal({"Road Song", "Train", "Train"}, Rows(main.SongList).OrderBy(Function(t) t))
             End Sub)
     End Sub
 
@@ -192,6 +196,15 @@ Public Class LibraryJobTests
                 Raise(box, "MouseDown", ClickAt((box.Width - main.Slider.sliderBar.Width) \ 2))
                 Assert.InRange(main.MediaPlayer.controls.currentPosition, 19.5, 21.0)
                 WaitFor(Function() main.lblDuration.Text = "00:20" OrElse main.lblDuration.Text = "00:21")
+                ' Dragging the bar follows the pointer, and the bar stays where it is held while playing.
+                Dim bar As PictureBox = main.Slider.sliderBar
+                Raise(bar, "MouseDown", ClickAt(4))
+                Dim held As Integer = bar.Left + 98
+                Raise(bar, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 4 + 98, 2, 0))
+                Assert.Equal(held, bar.Left)
+                Pump(600)
+                Raise(bar, "MouseUp", ClickAt(4))
+                Assert.InRange(main.MediaPlayer.controls.currentPosition, held * 40 / 392 - 0.5, held * 40 / 392 + 0.5)
                 Raise(main.cmdStop, "Click")
                 WaitFor(Function() main.lblStatus.Text = "Stopped")
                 Assert.Equal(0.0, main.MediaPlayer.controls.currentPosition)
@@ -224,6 +237,20 @@ Public Class LibraryJobTests
                 main.mnuSoundOff.PerformClick()
                 Assert.Equal({False, False}, {main.MediaPlayer.settings.mute, main.mnuSoundOff.Checked})
                 Assert.Equal("Turn Sound Off", main.ToolTip.GetToolTip(main.imgVolume))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Volume_TheBarFollowsTheDragAndIsSavedOnClose()
+        Run(Sub()
+                Dim main As frmPeltazoGUI = Start()
+                Raise(main.VolumeMarker.VolumeBar, "MouseDown", ClickAt(4))
+                Raise(main.VolumeMarker.VolumeBar, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 4 - 20, 2, 0))
+                Raise(main.VolumeMarker.VolumeBar, "MouseUp", ClickAt(4))
+                Assert.Equal(80, main.MediaPlayer.settings.volume)
+                main.Close()
+                WaitFor(Function() Application.OpenForms.Count = 0, 8000)
+                Assert.Contains("<Volume>80", ReadFile("peltazo.pref").Split(ControlChars.Lf))
             End Sub)
     End Sub
 

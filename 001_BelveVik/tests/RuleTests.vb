@@ -88,6 +88,19 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub ExcludedLists_AreEmptyWhileTheirFilesAreMissing()
+        Run(Sub()
+                Using player As New AxWMPLib.AxWindowsMediaPlayer()
+                    Com.writeGrammar(player, True)
+                End Using
+                File.Delete(Path.Combine(Folder, "excludedMedia.aini"))
+                File.Delete(Path.Combine(Folder, "sourceMedia.aini"))
+                Assert.Empty(Com.getExcludedArray())
+                Assert.Empty(Com.getSourceArray())
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SoundPreferences_GiveAPathPerLevelUnderTheVoiceReadFirst()
         Run(Sub()
                 File.WriteAllLines(Path.Combine(Folder, "sounds.aini"), {"Voice: Alex", "Hello: 0", "GoodBye: 1", "SongFound: 2", "SongNotFound: 3"})

@@ -249,6 +249,8 @@ Public Class SettingsJobTests
                 Dim main As frmPeltazoGUI = Start()
                 main.mnuMissSongs.PerformClick()
                 Dim list As frmMissingInfo = Open(Of frmMissingInfo)()
+                list.cmdEdit.PerformClick()
+                Assert.Empty(Application.OpenForms.OfType(Of frmEditInfomation))
                 list.lstTitle.SelectedItem = "Bad/Title"
                 WhenShown(Of frmEditInfomation)(Sub(edit)
                     edit.txtTitle.Text = "Bad Title"
@@ -280,8 +282,10 @@ Public Class SettingsJobTests
     <Fact>
     Public Sub Options_OkSavesPreferencesAndRebuildsGrammar()
         Run(Sub()
-                Library(Song("Road Song", "The Band", "Rock"))
+                Library(Song("Road Song", "The Band", "Rock", seconds:=60), Song("Blue", "Miles", "Jazz", seconds:=60))
                 Dim main As frmPeltazoGUI = Start()
+                DoubleClickRow(main.SongList, "Road Song")
+                WaitFor(Function() main.lblStatus.Text = "Playing")
                 WhenShown(Of frmOptions)(Sub(options)
                     options.ckOpacity.Checked = True
                     options.cboTrans.SelectedIndex = 3
@@ -298,6 +302,14 @@ Public Class SettingsJobTests
                 Assert.Contains("<P>Computer Find Road Song</P>", ReadFile("grammar.xml"))
                 Assert.Equal(0.7, main.Opacity, 2)
                 Assert.True(main.MenuItem6.Enabled)
+                WaitFor(Function() main.MediaPlayer.currentMedia.name = "Road Song" AndAlso main.lblStatus.Text = "Playing")
+                ' Playback resumed after OK is not taken back to that song by a later visit.
+                DoubleClickRow(main.SongList, "Blue")
+                WaitFor(Function() main.lblTitle.Text = "Blue")
+                WhenShown(Of frmOptions)(Sub(options) options.cmdCancel.PerformClick())
+                main.MenuItem6.PerformClick()
+                Pump(300)
+                Assert.Equal("Blue", main.MediaPlayer.currentMedia.name)
                 WhenShown(Of frmOptions)(Sub(options)
                     options.txtCommand.Text = ""
                     options.cmdOK.PerformClick()
