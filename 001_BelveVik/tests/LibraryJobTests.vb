@@ -241,16 +241,15 @@ Public Class LibraryJobTests
     End Sub
 
     <Fact>
-    Public Sub Volume_TheBarFollowsTheDragAndIsSavedOnClose()
+    Public Sub Volume_TheBarFollowsTheDragAndMarksThePreferencesChanged()
         Run(Sub()
                 Dim main As frmPeltazoGUI = Start()
                 Raise(main.VolumeMarker.VolumeBar, "MouseDown", ClickAt(4))
                 Raise(main.VolumeMarker.VolumeBar, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 4 - 20, 2, 0))
                 Raise(main.VolumeMarker.VolumeBar, "MouseUp", ClickAt(4))
                 Assert.Equal(80, main.MediaPlayer.settings.volume)
-                main.Close()
-                WaitFor(Function() Application.OpenForms.Count = 0, 8000)
-                Assert.Contains("<Volume>80", ReadFile("peltazo.pref").Split(ControlChars.Lf))
+                ' Saving changed preferences on exit is the Exit test's part.
+                Assert.True(main.updatePrefs)
             End Sub)
     End Sub
 
