@@ -170,9 +170,9 @@ Module Com
 
             'Now enumerate all of the files and their properties
 
-            Dim media As WMPLib.IWMPStringCollection
-            Dim audio As WMPLib.IWMPStringCollection
-            Dim genre As WMPLib.IWMPStringCollection
+            Dim albums As WMPLib.IWMPStringCollection
+            Dim artists As WMPLib.IWMPStringCollection
+            Dim genres As WMPLib.IWMPStringCollection
             Dim itemCount As Integer
             ' As a side effect of the rebuild, this replaces the player's current playlist with
             ' every audio item in the library.
@@ -259,25 +259,25 @@ Module Com
             End If
             'Now write the Artist, Genre and Album information
 
-            audio = mediaplayer.mediaCollection.getAttributeStringCollection("Artist", "Audio")
-            genre = mediaplayer.mediaCollection.getAttributeStringCollection("Genre", "Audio")
+            artists = mediaplayer.mediaCollection.getAttributeStringCollection("Artist", "Audio")
+            genres = mediaplayer.mediaCollection.getAttributeStringCollection("Genre", "Audio")
             ' Artist, genre and album names that fail validString are simply left out. Unlike
             ' tracks, they are not recorded in the excluded lists.
-            media = mediaplayer.mediaCollection.getAttributeStringCollection("Album", "Audio")
+            albums = mediaplayer.mediaCollection.getAttributeStringCollection("Album", "Audio")
 
-            For i = 0 To audio.count - 1
-                If Com.validString(audio.Item(i)) = True Then
-                    sr.WriteLine("<P>" & commandString & "Artist " & audio.Item(i) & "</P>")
+            For i = 0 To artists.count - 1
+                If Com.validString(artists.Item(i)) = True Then
+                    sr.WriteLine("<P>" & commandString & "Artist " & artists.Item(i) & "</P>")
                 End If
             Next
-            For i = 0 To genre.count - 1
-                If Com.validString(genre.Item(i)) = True Then
-                    sr.WriteLine("<P>" & commandString & "Genre " & genre.Item(i) & "</P>")
+            For i = 0 To genres.count - 1
+                If Com.validString(genres.Item(i)) = True Then
+                    sr.WriteLine("<P>" & commandString & "Genre " & genres.Item(i) & "</P>")
                 End If
             Next
-            For i = 0 To media.count - 1
-                If Com.validString(media.Item(i)) = True Then
-                    sr.WriteLine("<P>" & commandString & "Album " & media.Item(i) & "</P>")
+            For i = 0 To albums.count - 1
+                If Com.validString(albums.Item(i)) = True Then
+                    sr.WriteLine("<P>" & commandString & "Album " & albums.Item(i) & "</P>")
                 End If
             Next
 

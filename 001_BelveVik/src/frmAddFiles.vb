@@ -20,8 +20,8 @@ Partial Public Class frmAddFiles
         Dim sf
         Dim objFSO
         Dim objFolder As Shell32.Folder2
-        Dim sd As Scripting.Folder
-        Dim sds As Scripting.Folder
+        Dim folder As Scripting.Folder
+        Dim subFolder As Scripting.Folder
         ' create the shell object
         sf = CreateObject("Shell.Application")
         objFSO = CreateObject("Scripting.FileSystemObject")
@@ -40,24 +40,24 @@ Partial Public Class frmAddFiles
             Exit Sub
         End If
         ' get the object corresponding to the folder
-        sd = objFSO.GetFolder(objFolder.Self.Path)
-        If Not sd Is Nothing Then
+        folder = objFSO.GetFolder(objFolder.Self.Path)
+        If Not folder Is Nothing Then
             ' The chosen folder is always added first, then its subfolders if the box is ticked.
-            Forms.frmPeltazo.UpdateLibrary(sd)
+            Forms.frmPeltazo.UpdateLibrary(folder)
             ' includeSubFolders update library
             If cksubFolders.Checked = True Then
                 ' SubFolders yields only the direct children of the chosen folder. Deeper levels
                 ' are not visited.
-                For Each sds In sd.SubFolders
-                    Forms.frmPeltazo.UpdateLibrary(sds)
-                Next sds
+                For Each subFolder In folder.SubFolders
+                    Forms.frmPeltazo.UpdateLibrary(subFolder)
+                Next subFolder
             End If
         End If
-        sd = Nothing
+        folder = Nothing
         sf = Nothing
         objFSO = Nothing
         sf = Nothing
-        sds = Nothing
+        subFolder = Nothing
         objFolder = Nothing
         ' The form closes only after a folder was chosen, whether or not the library update added
         ' anything.

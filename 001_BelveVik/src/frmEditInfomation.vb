@@ -353,7 +353,7 @@ Public Class frmEditInfomation
         Dim peltazoPlayer As AxWMPLib.AxWindowsMediaPlayer
         Dim msgboxInfo As String
         Dim mediaList As IWMPPlaylist
-        Dim direction As Integer
+        Dim i As Integer
         Dim upperlimit As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the artist " & originalArtist & Chr(13) & Chr(10) & " to the artist " & txtArtist.Text & "?"
@@ -362,8 +362,8 @@ Public Class frmEditInfomation
             ' slightly are left alone. The song being edited is in this list too and is written
             ' again by cmdOK_Click.
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("Artist", originalArtist)
-            For direction = 0 To mediaList.count - 1 Step 1
-                mediaList.Item(direction).setItemInfo("Artist", txtArtist.Text)
+            For i = 0 To mediaList.count - 1 Step 1
+                mediaList.Item(i).setItemInfo("Artist", txtArtist.Text)
             Next
             ' From here on, errors are skipped. If the old artist is not in ArtistList, IndexOf
             ' gives -1 and RemoveAt fails quietly. The media writes above run before this line, so
@@ -380,7 +380,7 @@ Public Class frmEditInfomation
         Dim peltazoPlayer As AxWMPLib.AxWindowsMediaPlayer
         Dim msgboxInfo As String
         Dim mediaList As IWMPPlaylist
-        Dim direction As Integer
+        Dim i As Integer
         Dim upperlimit As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the genre " & originalGenre & Chr(13) & Chr(10) & " to the genre " & txtGenre.Text & "?"
@@ -388,8 +388,8 @@ Public Class frmEditInfomation
             ' The same exact match on the old genre applies here. All matching songs are rewritten
             ' before the genre list is touched.
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("genre", originalGenre)
-            For direction = 0 To mediaList.count - 1 Step 1
-                mediaList.Item(direction).setItemInfo("genre", txtGenre.Text)
+            For i = 0 To mediaList.count - 1 Step 1
+                mediaList.Item(i).setItemInfo("genre", txtGenre.Text)
             Next
             With Forms.frmPeltazo
                 ' The old genre must be in GenreList. If it is not, IndexOf returns -1 and
@@ -405,14 +405,14 @@ Public Class frmEditInfomation
         Dim peltazoPlayer As AxWMPLib.AxWindowsMediaPlayer
         Dim msgboxInfo As String
         Dim mediaList As IWMPPlaylist
-        Dim direction As Integer
+        Dim i As Integer
         Dim upperlimit As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the album " & originalAlbum & Chr(13) & Chr(10) & " to the album " & txtAlbum.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("album", originalAlbum)
-            For direction = 0 To mediaList.count - 1 Step 1
-                mediaList.Item(direction).setItemInfo("album", txtAlbum.Text)
+            For i = 0 To mediaList.count - 1 Step 1
+                mediaList.Item(i).setItemInfo("album", txtAlbum.Text)
             Next
             With Forms.frmPeltazo
                 ' The old album must be in AlbumList. If it is not, IndexOf returns -1 and

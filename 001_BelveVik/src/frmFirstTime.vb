@@ -10,7 +10,7 @@ Public Class frmFirstTime
     End Sub
 
     Private Sub Buton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim chn As Integer
+        Dim choice As Integer
         Dim msg As String
 
         msg = "Warning: Continuing without setting up a speech profile" & vbCrLf
@@ -19,9 +19,9 @@ Public Class frmFirstTime
         msg = msg & "click 'Cancel'"
         ' The warning comes before either branch, so Cancel leaves the wizard on its current page
         ' and nothing is written or saved.
-        chn = MsgBox(msg, MsgBoxStyle.OKCancel, "Warning")
+        choice = MsgBox(msg, MsgBoxStyle.OKCancel, "Warning")
 
-        If chn = MsgBoxResult.Cancel Then
+        If choice = MsgBoxResult.Cancel Then
             Exit Sub
         End If
 

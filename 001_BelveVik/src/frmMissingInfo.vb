@@ -8,7 +8,7 @@ Public Class frmMissingInfo
     Public Sub loadExludedMedia(ByVal mediaplayer As AxWMPLib.AxWindowsMediaPlayer)
         Dim frmLoading As New frmUpdateLib, pList As WMPLib.IWMPPlaylist, xFound As Boolean
         Dim eArray As ArrayList, sArray As ArrayList, a As Integer, b As Integer, c As Integer, d As Integer, e As Integer, f As Integer
-        Dim j As Integer, pOrganze As WMPLib.IWMPPlaylist, g As WMPLib.IWMPPlaylist, artists As WMPLib.IWMPStringCollection
+        Dim j As Integer, withoutGenre As WMPLib.IWMPPlaylist, withoutArtist As WMPLib.IWMPPlaylist, artists As WMPLib.IWMPStringCollection
         Dim genres As WMPLib.IWMPStringCollection
 
         frmLoading.Label1.Text = "Retrieving list. Please wait..."
@@ -17,8 +17,8 @@ Public Class frmMissingInfo
 
         iMediaPlayer = mediaplayer
         pList = mediaplayer.playlistCollection.newPlaylist("iExcludedMedia")
-        g = mediaplayer.playlistCollection.newPlaylist("iArtists")
-        pOrganze = mediaplayer.playlistCollection.newPlaylist("iGenres")
+        withoutArtist = mediaplayer.playlistCollection.newPlaylist("iArtists")
+        withoutGenre = mediaplayer.playlistCollection.newPlaylist("iGenres")
         artists = mediaplayer.mediaCollection.getAttributeStringCollection("Artist", "Audio")
         genres = mediaplayer.mediaCollection.getAttributeStringCollection("Genre", "Audio")
 
@@ -27,7 +27,7 @@ Public Class frmMissingInfo
         If artists.item(0).Length = Nothing Then
             With mediaplayer.mediaCollection.getByAuthor(artists.item(0))
                 For a = 0 To (.count - 1)
-                    g.appendItem(.item(a))
+                    withoutArtist.appendItem(.item(a))
                 Next
             End With
         End If
@@ -35,35 +35,35 @@ Public Class frmMissingInfo
         If genres.item(0) = "" Then
             With mediaplayer.mediaCollection.getByAttribute("Genre", "")
                 For a = 0 To (.count - 1)
-                    pOrganze.appendItem(.item(a))
+                    withoutGenre.appendItem(.item(a))
                 Next
             End With
 
         End If
 
 
-        If g.count > 0 Then
+        If withoutArtist.count > 0 Then
 
-            For a = 0 To (g.count - 1)
-                pList.appendItem(g.item(a))
+            For a = 0 To (withoutArtist.count - 1)
+                pList.appendItem(withoutArtist.item(a))
             Next
         End If
 
-        If pOrganze.count > 0 Then
+        If withoutGenre.count > 0 Then
             xFound = False
 
             ' Adds songs with no genre, skipping any whose sourceURL is already listed, so a song
             ' missing both artist and genre appears once.
-            For a = 0 To (pOrganze.count - 1)
+            For a = 0 To (withoutGenre.count - 1)
                 For b = 0 To (pList.count - 1)
-                    If pList(b).sourceURL = pOrganze(a).sourceURL Then
+                    If pList(b).sourceURL = withoutGenre(a).sourceURL Then
                         xFound = True
                         Exit For
                     Else : xFound = False
                     End If
                 Next
                 If xFound = False Then
-                    pList.appendItem(pOrganze(a))
+                    pList.appendItem(withoutGenre(a))
                 End If
             Next
 
@@ -130,16 +130,16 @@ Public Class frmMissingInfo
 
         ' With no title chosen there is nothing to edit.
         If lstTitle.SelectedItem Is Nothing Then Exit Sub
-        Dim frmLoading As New frmEditInfomation
+        Dim frmEdit As New frmEditInfomation
 
         iMedia = iMediaPlayer.mediaCollection.getByName(lstTitle.SelectedItem)(0)
 
-        frmLoading.loadInformation(iMedia.getItemInfo("Title"), iMedia.getItemInfo("Artist"), iMedia.getItemInfo("Genre"), iMedia.getItemInfo("Album"), iMedia, iMedia.getItemInfo("Subtitle"))
+        frmEdit.loadInformation(iMedia.getItemInfo("Title"), iMedia.getItemInfo("Artist"), iMedia.getItemInfo("Genre"), iMedia.getItemInfo("Album"), iMedia, iMedia.getItemInfo("Subtitle"))
 
-        frmLoading.Show()
+        frmEdit.Show()
         ' Waits for the edit form to hide by pumping messages, so the steps below run only after
         ' editing ends.
-        Do While frmLoading.Visible = True
+        Do While frmEdit.Visible = True
             Application.DoEvents()
         Loop
 

@@ -251,13 +251,13 @@ Public Class frmOptions
     Private Sub cmdSounds_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSounds.Click
         ' This counts as a change even if nothing is altered in the sounds dialog.
         Me.changesMade = True
-        Dim x As New frmSounds
+        Dim soundsForm As New frmSounds
         Me.frmSoundsIsActive = True
-        x.Visible = True
+        soundsForm.Visible = True
         ' The message loop is pumped until the sounds form hides itself. This makes the shown form
         ' act like a modal dialog, and frmSoundsIsActive tells Activated to send focus elsewhere
         ' meanwhile.
-        While x.Visible = True
+        While soundsForm.Visible = True
             Application.DoEvents()
         End While
         ' This form is registered before Focus, so any Activated raised while the flag is still

@@ -42,7 +42,7 @@ Public Class frmPeltazoGUI
     ''' </summary>
     Dim lblText As Label
     Dim lblTextStr As String
-    Dim lblInteger As Integer
+    Dim scrollOffset As Integer
     ''' <summary>
     ''' True while a scroll tick writes the label, so lblTitle_TextChanged ignores that write.
     ''' </summary>
@@ -73,13 +73,13 @@ Public Class frmPeltazoGUI
     ''' </summary>
     Public Sub UpdateLibrary(ByVal newFolder As Scripting.Folder)
 
-        Dim tempMedia As Object, zpath As String
+        Dim tempMedia As Object, path As String
         For Each tempMedia In newFolder.Files
             If tempMedia.Path.EndsWith(".mp3") Or tempMedia.Path.EndsWith(".wma") Then
-                zpath = tempMedia.path
-                Me.MediaPlayer.mediaCollection.add(zpath)
+                path = tempMedia.path
+                Me.MediaPlayer.mediaCollection.add(path)
                 Forms.frmAdd.Focus()
-                Forms.frmAdd.lblStatus.Text = "Adding " & zpath
+                Forms.frmAdd.lblStatus.Text = "Adding " & path
                 Forms.frmAdd.Refresh()
                 Forms.frmAdd.lblStatus.Refresh()
 
@@ -430,24 +430,24 @@ Public Class frmPeltazoGUI
         If lblStatus.Text = "Playing" Then
             pause()
 
-            Dim gl As Double 'current media position
-            Dim li As WMPLib.IWMPPlaylist 'last playlist
-            Dim ly As WMPLib.IWMPMedia 'current item
+            Dim savedPosition As Double
+            Dim savedPlaylist As WMPLib.IWMPPlaylist
+            Dim savedItem As WMPLib.IWMPMedia
 
             ' Position, playlist and item are captured before LoadMediaList, which replaces
             ' currentPlaylist with all audio. They are put back afterwards so playback resumes
             ' where it was.
-            gl = MediaPlayer.controls.currentPosition
-            li = MediaPlayer.currentPlaylist
-            ly = MediaPlayer.controls.currentItem
+            savedPosition = MediaPlayer.controls.currentPosition
+            savedPlaylist = MediaPlayer.currentPlaylist
+            savedItem = MediaPlayer.controls.currentItem
 
 
             Me.LoadMediaList()
             If MediaPlayer.currentPlaylist Is Nothing = False Then lastPlaylist = MediaPlayer.currentPlaylist
-            MediaPlayer.currentPlaylist = li
+            MediaPlayer.currentPlaylist = savedPlaylist
             ' The item is restored before the position so the position applies to that item.
-            MediaPlayer.controls.currentItem = ly
-            MediaPlayer.controls.currentPosition = gl
+            MediaPlayer.controls.currentItem = savedItem
+            MediaPlayer.controls.currentPosition = savedPosition
             Me.PlayList.Items.Clear()
             updatePlayList() 'update playlist with this MP.currentplaylist
             play()
@@ -456,11 +456,11 @@ Public Class frmPeltazoGUI
             Me.LoadMediaList()
         End If
 
-        Dim mnuffm As New frmPeltazoGUI
-        Com.writeGrammar(mnuffm.MediaPlayer, pVariables.getNickname())
+        Dim spareForm As New frmPeltazoGUI
+        Com.writeGrammar(spareForm.MediaPlayer, pVariables.getNickname())
         ' The spare window, never shown, only lends its player, which writeGrammar has started
         ' on the library; it is let go here.
-        mnuffm.Dispose()
+        spareForm.Dispose()
         ' Same grammar rewrite then speech restart sequence as at load.
         SpeechController.DisableSpeech()
         SpeechController.InitializeSpeech()
@@ -529,7 +529,7 @@ Public Class frmPeltazoGUI
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         frmOptionsIsActive = True
 
-        Dim xl As String, xy As String
+        Dim title As String, artist As String
 
         If lblTitle.Text = "" Then
             lblTitle.Visible = False
@@ -541,8 +541,8 @@ Public Class frmPeltazoGUI
 
         Dim form As New frmOptions
         form.Tag = "Focus"
-        xl = lblTitle.Text
-        xy = lblArtist.Text
+        title = lblTitle.Text
+        artist = lblArtist.Text
         form.Show()
         MenuItem6.Enabled = False
         While form.Visible = True
@@ -568,8 +568,8 @@ Public Class frmPeltazoGUI
         End If
 
         frmOptionsIsActive = False
-        lblTitle.Text = xl
-        lblArtist.Text = xy
+        lblTitle.Text = title
+        lblArtist.Text = artist
         lblTitle.Visible = True
         lblArtist.Visible = True
     End Sub
@@ -822,12 +822,12 @@ Public Class frmPeltazoGUI
         Dim m As WMPLib.IWMPMedia
         m = Me.MediaPlayer.mediaCollection.getByName(PlayList.SelectedItem).Item(0)
 
-        Dim dexx As Integer = PlayList.SelectedIndex
+        Dim index As Integer = PlayList.SelectedIndex
 
         PlayList.Items.RemoveAt(PlayList.SelectedIndex)
         Me.PlayList.Refresh()
-        If dexx <> 0 Then
-            Me.PlayList.SelectedIndex = dexx - 1
+        If index <> 0 Then
+            Me.PlayList.SelectedIndex = index - 1
             Me.MediaPlayer.currentPlaylist.removeItem(m)
         Else
             Me.MediaPlayer.currentPlaylist.removeItem(m)
@@ -844,9 +844,9 @@ Public Class frmPeltazoGUI
     End Sub
 
     Private Sub mnuSpeechOpt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSpeechOpt.Click
-        Dim ryt_obj As New Shell32.Shell()
-        ryt_obj.ControlPanelItem(Application.StartupPath & "\sapi.cpl")
-        ryt_obj = Nothing
+        Dim shell As New Shell32.Shell()
+        shell.ControlPanelItem(Application.StartupPath & "\sapi.cpl")
+        shell = Nothing
     End Sub
 
 
@@ -1732,11 +1732,11 @@ x:
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        Dim msdd As String = "Email: support@mailbox.example" & ControlChars.CrLf _
+        Dim message As String = "Email: support@mailbox.example" & ControlChars.CrLf _
         & "Please include 'Peltazo' in the subject line" & ControlChars.CrLf _
         & "and provide as much information as possible" & ControlChars.CrLf _
         & "about the problem. Thank you!"
-        MsgBox(msdd, MsgBoxStyle.OKOnly, "Contact Us")
+        MsgBox(message, MsgBoxStyle.OKOnly, "Contact Us")
     End Sub
 
     Private Sub mnuAlbums_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAlbums.Click
@@ -2022,7 +2022,7 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
             ' scrolls through.
             lblTextStr = lblTitle.Text
             ' Starting at -10 leaves the label blank for nine ticks before offset 0 is shown.
-            lblInteger = -10
+            scrollOffset = -10
             ' Clearing the label raises TextChanged again with empty text. That nested call stops
             ' and disables tmrTextScroll and centres the label. The left alignment and Start that
             ' follow have to stay after this line to undo it.
@@ -2040,7 +2040,7 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
     End Sub
 
     ''' <summary>
-    ''' Each tick shows the text from offset lblInteger, padded to 39 characters. For a 45-character
+    ''' Each tick shows the text from offset scrollOffset, padded to 39 characters. For a 45-character
     ''' title, offsets 0 to 44 scroll by. Then the offset resets to -10 and the whole title stays up
     ''' for about ten ticks before scrolling again.
     ''' </summary>
@@ -2048,26 +2048,26 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
         tmrScrollOn = True
         Try
 
-            lblInteger = lblInteger + 1
+            scrollOffset = scrollOffset + 1
 
 
-            If lblInteger < 0 Then Exit Sub
+            If scrollOffset < 0 Then Exit Sub
 
-            If lblInteger > Len(lblTextStr) - 1 Then
-                lblInteger = -10
+            If scrollOffset > Len(lblTextStr) - 1 Then
+                scrollOffset = -10
                 lblText.Text = lblTextStr.Substring(0).PadRight(39)
 
             Else
 
 
-                Dim substr As String = lblTextStr.Substring(lblInteger).PadRight(39)
+                Dim substr As String = lblTextStr.Substring(scrollOffset).PadRight(39)
                 lblText.Text = substr
 
                 'changes skip autoAlign start
                 If Len(substr.Trim) = 0 Then
                     ' A tail made only of spaces restarts at offset 0 rather than scrolling
                     ' through blanks.
-                    lblInteger = 0
+                    scrollOffset = 0
                 End If
             End If
 
@@ -2101,11 +2101,11 @@ a:      MsgBox("This disc does not have audio tracks available to play.")
         Com.loadAIEKONpref()
 
         loadLocalPreferences()
-        Dim mnuffm As New frmPeltazoGUI
-        Com.writeGrammar(mnuffm.MediaPlayer, pVariables.getNickname())
+        Dim spareForm As New frmPeltazoGUI
+        Com.writeGrammar(spareForm.MediaPlayer, pVariables.getNickname())
         ' The spare window, never shown, only lends its player, which writeGrammar has started
         ' on the library; it is let go here.
-        mnuffm.Dispose()
+        spareForm.Dispose()
         SpeechController.DisableSpeech()
         SpeechController.InitializeSpeech()
         Dim arr As ArrayList = Com.getExcludedArray()

@@ -136,7 +136,7 @@ Public Class frmSounds
 
         End Select
         ' Node 2 is SongNotFound and node 3 is SongFound. The same order is used in
-        ' setpVariableSounds, SongPath and generateVoice.
+        ' setpVariableSounds, SoundPath and generateVoice.
         Select Case pVariables.gets_SongNotFound
             Case 0
                 tvSounds.Nodes(2).Checked = False
@@ -569,7 +569,7 @@ Public Class frmSounds
                 tvSounds.Nodes(13).Expand()
 
         End Select
-        ' Selects the first node so a node is always selected. SongPath and cmdPlay_Click read
+        ' Selects the first node so a node is always selected. SoundPath and cmdPlay_Click read
         ' tvSounds.SelectedNode without checking it.
         tvSounds.SelectedNode = tvSounds.Nodes(0)
 
@@ -624,100 +624,100 @@ Public Class frmSounds
                     If calc = 0 Then
                         pVariables.setp_Hello("None")
                     Else
-                        ' SongPath gets the node index, and its formal or casual folder comes
+                        ' SoundPath gets the node index, and its formal or casual folder comes
                         ' from node i.
-                        pVariables.setp_Hello(SongPath(i))
+                        pVariables.setp_Hello(SoundPath(i))
                     End If
                 Case 2
                     pVariables.sets_Goodbye(calc)
                     If calc = 0 Then
                         pVariables.setp_Goodbye("None")
                     Else
-                        pVariables.setp_Goodbye(SongPath(i))
+                        pVariables.setp_Goodbye(SoundPath(i))
                     End If
                 Case 3
                     pVariables.sets_SongNotFound(calc)
                     If calc = 0 Then
                         pVariables.setp_SongNotFound("None")
                     Else
-                        pVariables.setp_SongNotFound(SongPath(i))
+                        pVariables.setp_SongNotFound(SoundPath(i))
                     End If
                 Case 4
                     pVariables.sets_SongFound(calc)
                     If calc = 0 Then
                         pVariables.setp_SongFound("None")
                     Else
-                        pVariables.setp_SongFound(SongPath(i))
+                        pVariables.setp_SongFound(SoundPath(i))
                     End If
                 Case 5
                     pVariables.sets_Okay(calc)
                     If calc = 0 Then
                         pVariables.setp_Okay("None")
                     Else
-                        pVariables.setp_Okay(SongPath(i))
+                        pVariables.setp_Okay(SoundPath(i))
                     End If
                 Case 6
                     pVariables.sets_Error(calc)
                     If calc = 0 Then
                         pVariables.setp_Error("None")
                     Else
-                        pVariables.setp_Error(SongPath(i))
+                        pVariables.setp_Error(SoundPath(i))
                     End If
                 Case 7
                     pVariables.sets_SettingsChanged(calc)
                     If calc = 0 Then
                         pVariables.setp_SettingsChanged("None")
                     Else
-                        pVariables.setp_SettingsChanged(SongPath(i))
+                        pVariables.setp_SettingsChanged(SoundPath(i))
                     End If
                 Case 8
                     pVariables.sets_SpeechEna(calc)
                     If calc = 0 Then
                         pVariables.setp_SpeechEna("None")
                     Else
-                        pVariables.setp_SpeechEna(SongPath(i))
+                        pVariables.setp_SpeechEna(SoundPath(i))
                     End If
                 Case 9
                     pVariables.sets_SpeechDis(calc)
                     If calc = 0 Then
                         pVariables.setp_SpeechDis("None")
                     Else
-                        pVariables.setp_SpeechDis(SongPath(i))
+                        pVariables.setp_SpeechDis(SoundPath(i))
                     End If
                 Case 10
                     pVariables.sets_Playing(calc)
                     If calc = 0 Then
                         pVariables.setp_Playing("None")
                     Else
-                        pVariables.setp_Playing(SongPath(i))
+                        pVariables.setp_Playing(SoundPath(i))
                     End If
                 Case 11
                     pVariables.sets_Stopped(calc)
                     If calc = 0 Then
                         pVariables.setp_Stopped("None")
                     Else
-                        pVariables.setp_Stopped(SongPath(i))
+                        pVariables.setp_Stopped(SoundPath(i))
                     End If
                 Case 12
                     pVariables.sets_Next(calc)
                     If calc = 0 Then
                         pVariables.setp_Next("None")
                     Else
-                        pVariables.setp_Next(SongPath(i))
+                        pVariables.setp_Next(SoundPath(i))
                     End If
                 Case 13
                     pVariables.sets_Previous(calc)
                     If calc = 0 Then
                         pVariables.setp_Previous("None")
                     Else
-                        pVariables.setp_Previous(SongPath(i))
+                        pVariables.setp_Previous(SoundPath(i))
                     End If
                 Case 14
                     pVariables.sets_Paused(calc)
                     If calc = 0 Then
                         pVariables.setp_Paused("None")
                     Else
-                        pVariables.setp_Paused(SongPath(i))
+                        pVariables.setp_Paused(SoundPath(i))
                     End If
             End Select
         Next i
@@ -737,8 +737,8 @@ Public Class frmSounds
             generateVoice(eventIndex)
             Exit Sub
         End If
-        Dim ass As String = SongPath(eventIndex, tvSounds.SelectedNode)
-        Dim mPlayer As New SoundPlayer(ass)
+        Dim path As String = SoundPath(eventIndex, tvSounds.SelectedNode)
+        Dim mPlayer As New SoundPlayer(path)
         mPlayer.PlaySound()
     End Sub
 
@@ -754,38 +754,37 @@ Public Class frmSounds
     ''' ends. j uses the node order, so 11 to 13 are next, previous and paused.
     ''' </summary>
     Private Sub generateVoice(ByVal j As Integer)
-        Dim smm As New SpeechLib.SpVoice
-        smm = New SpeechLib.SpVoice
+        Dim voice As New SpeechLib.SpVoice
 
         Select Case j
             Case 0
-                smm.Speak(pVariables.get_Hello(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_Hello(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 1
-                smm.Speak(pVariables.get_Goodbye(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_Goodbye(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 2
-                smm.Speak(pVariables.get_snf(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_snf(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 3
-                smm.Speak(pVariables.get_sf(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_sf(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 4
-                smm.Speak(pVariables.get_okay(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_okay(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 5
-                smm.Speak(pVariables.get_error(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_error(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 6
-                smm.Speak(pVariables.get_SettingsChanged(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_SettingsChanged(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 7
-                smm.Speak(pVariables.get_speechena(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_speechena(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 8
-                smm.Speak(pVariables.get_speechdis(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_speechdis(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 9
-                smm.Speak(pVariables.get_play(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_play(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 10
-                smm.Speak(pVariables.get_stop(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_stop(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 11
-                smm.Speak(pVariables.get_next(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_next(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 12
-                smm.Speak(pVariables.get_previous(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_previous(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Case 13
-                smm.Speak(pVariables.get_pause(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
+                voice.Speak(pVariables.get_pause(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
         End Select
     End Sub
 
@@ -894,7 +893,7 @@ Public Class frmSounds
     ''' Builds the wav path for event k under the current voice. For example, voice "Alex", formal
     ''' and k = 0 give StartupPath\sounds\Alex\formal\Hello.wav.
     ''' </summary>
-    Private Function SongPath(ByVal k As Integer, Optional ByVal levelNode As TreeNode = Nothing)
+    Private Function SoundPath(ByVal k As Integer, Optional ByVal levelNode As TreeNode = Nothing)
         ' pVariables.Voice is used as a folder name as it stands, so the folder under sounds must
         ' match the voice name exactly.
         Dim path As String = Application.StartupPath & "\sounds\" & pVariables.get_Voice() & "\"
