@@ -378,15 +378,15 @@ Module Com
     ''' </summary>
     Function getExcludedArray() As ArrayList
         'Returns the list of files that did not meet certain criteria for speech recgnition
-        GoTo L1
+        GoTo ReadList
 ' The GoTo above skips this reset on entry. Any error after the On Error line, such as a missing
 ' file, jumps here. It replaces the list with an empty one, which drops any lines read before the
 ' error, and returns it.
-L0:
+ReadFailed:
         excludedArray = New ArrayList
         Return excludedArray
-L1:
-        On Error GoTo L0
+ReadList:
+        On Error GoTo ReadFailed
         ' An empty list always triggers a read, so when no tracks were excluded the empty file is
         ' reread on every call.
         If excludedArray.Count = 0 Then
@@ -414,12 +414,12 @@ L1:
     ''' </summary>
     Function getSourceArray() As ArrayList
         'Returns the src of the media corresponding to the list given from getExcludedArray()
-        GoTo L1
-L0:
+        GoTo ReadList
+ReadFailed:
         sourceArray = New ArrayList
         Return sourceArray
-L1:
-        On Error GoTo L0
+ReadList:
+        On Error GoTo ReadFailed
         If sourceArray.Count = 0 Then
 
             'if there is nothing in the Array, then its time to populate it.

@@ -180,8 +180,8 @@ Public Class frmMissingInfo
 
         For a = 0 To (eExcludedArray.Count - 1)
             ' If any excluded name has no match in the library, indexing (0) fails and control
-            ' jumps to eSaveOne, which treats the grammar file as corrupt.
-            On Error GoTo eSaveOne
+            ' jumps to Err_Handler, which treats the grammar file as corrupt.
+            On Error GoTo Err_Handler
             xList.appendItem(iMediaPlayer.mediaCollection.getByName(eExcludedArray(a))(0))
 
         Next
@@ -209,7 +209,7 @@ Public Class frmMissingInfo
         End If
 
         Exit Sub
-eSaveOne:
+Err_Handler:
         ' With OkOnly the result is always Ok, so the repair and close always run.
         If MsgBox("The grammar file is corrupt. It will be repaired. Then retry your request.", MsgBoxStyle.OkOnly, "Corrupt Grammar") = MsgBoxResult.Ok Then
             com.writeGrammar(Forms.frmPeltazo.MediaPlayer, getNickname)

@@ -1033,9 +1033,9 @@ Public Class frmPeltazoGUI
     End Sub
 
     Private Sub timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timer.Tick
-        ' Errors, such as having no current media, land at g, which stops the timer and shows zero
-        ' time.
-        On Error GoTo g
+        ' Errors, such as having no current media, land at Err_Handler, which stops the timer and
+        ' shows zero time.
+        On Error GoTo Err_Handler
         ' Once the position reaches the media duration the timer stops. play starts it again.
         If MediaPlayer.controls.currentPosition >= MediaPlayer.currentMedia.duration Then
             timer.Stop()
@@ -1049,7 +1049,7 @@ Public Class frmPeltazoGUI
         End If
         Exit Sub
 
-g:      timer.Stop()
+Err_Handler: timer.Stop()
         lblDuration.Text = "00:00"
         Exit Sub
     End Sub
@@ -1608,7 +1608,7 @@ g:      timer.Stop()
     End Sub
 
     Private Sub MediaPlayer_PlayStateChange(ByVal sender As Object, ByVal e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent) Handles MediaPlayer.PlayStateChange
-        On Error GoTo x
+        On Error GoTo Err_Handler
 
         ' Labels are refreshed from the current media only while pVariables.getTransitioning is
         ' False. Handlers that swap playlists set it around the swap so the shown title and artist
@@ -1715,7 +1715,7 @@ g:      timer.Stop()
 
 ' Any error in this handler stops playback and falls back to the first playlist in the player's
 ' playlist collection.
-x:
+Err_Handler:
 
         MediaPlayer.controls.stop()
         cmdPlay.Image = Me.imgPlay.Images(0)
@@ -1883,40 +1883,40 @@ x:
 
     Private Sub mnuCD1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCD1.Click
         ' Any failure loading the drive's playlist is reported as a disc without audio tracks.
-        On Error GoTo a
+        On Error GoTo Err_Handler
 
         loadCDPlaylist(mnuCD1.Index)
         Exit Sub
 
-a:      MsgBox("This disc does not have audio tracks available to play.")
+Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
     End Sub
 
     Private Sub mnuCD2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCD2.Click
-        On Error GoTo a
+        On Error GoTo Err_Handler
 
         loadCDPlaylist(mnuCD2.Index)
         Exit Sub
 
-a:      MsgBox("This disc does not have audio tracks available to play.")
+Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
     End Sub
 
     Private Sub mnuCD3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCD3.Click
 
-        On Error GoTo a
+        On Error GoTo Err_Handler
 
         loadCDPlaylist(mnuCD3.Index)
         Exit Sub
 
-a:      MsgBox("This disc does not have audio tracks available to play.")
+Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
     End Sub
 
     Private Sub mnuCD4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCD4.Click
-        On Error GoTo a
+        On Error GoTo Err_Handler
 
         loadCDPlaylist(mnuCD4.Index)
         Exit Sub
 
-a:      MsgBox("This disc does not have audio tracks available to play.")
+Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
     End Sub
 
     Private Sub loadCDPlaylist(ByVal cdInt As Integer)
