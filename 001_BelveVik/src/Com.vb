@@ -110,16 +110,16 @@ Module Com
         appPath = Application.StartupPath
         Try
             Dim sl As IO.StreamWriter = New IO.StreamWriter(appPath + "\peltazo.pref")
-            sl.WriteLine("<Opacity>" & CStr(pVariables.getOpacity))
-            sl.WriteLine("<Fullscreen>" & CStr(pVariables.getFullscreen))
-            sl.WriteLine("<VisualReco>" & CStr(pVariables.getVisualReco))
-            sl.WriteLine("<AudioReco>" & CStr(pVariables.getAudioReco))
-            sl.WriteLine("<Nickname>" & CStr(pVariables.getNickname))
+            sl.WriteLine("<Opacity>" & pVariables.getOpacity)
+            sl.WriteLine("<Fullscreen>" & pVariables.getFullscreen)
+            sl.WriteLine("<VisualReco>" & pVariables.getVisualReco)
+            sl.WriteLine("<AudioReco>" & pVariables.getAudioReco)
+            sl.WriteLine("<Nickname>" & pVariables.getNickname)
             sl.WriteLine("<CommandString>" & pVariables.getCommandString)
-            sl.WriteLine("<ft>" & CStr(pVariables.getFirstTime))
+            sl.WriteLine("<ft>" & pVariables.getFirstTime)
             sl.WriteLine("<Volume>" & pVariables.get_VolumeLevel)
             sl.WriteLine("<Shuffle>" & pVariables.get_Shuffle)
-            sl.WriteLine("<frmAddFiles.subFolders>" & CStr(pVariables.get_IncludeSubFolers))
+            sl.WriteLine("<frmAddFiles.subFolders>" & pVariables.get_IncludeSubFolers)
             sl.WriteLine("<DebugMenu>" & pVariables.get_debugmenu)
             sl.WriteLine("<SuppressExcluded>" & pVariables.getpSuppressExcludedNotification)
             sl.Close()
@@ -482,12 +482,7 @@ ReadList:
     Function writeSoundPreferences(ByVal hello As Integer, ByVal goodbye As Integer, ByVal sf As Integer, ByVal snf As Integer, ByVal ok As Integer, ByVal err As Integer, ByVal settings As Integer, ByVal spe As Integer, ByVal spd As Integer, ByVal play As Integer, ByVal stopped As Integer, ByVal nxt As Integer, ByVal prev As Integer, ByVal pause As Integer, ByVal voice As String)
         'Writes the preferences for the computer sounds to file
 
-        Dim frmSounds As New frmSounds
-        Dim soundDirectory As String
-
-        soundDirectory = Application.StartupPath
-
-        Dim streamWriter As New IO.StreamWriter(soundDirectory & "\sounds.aini")
+        Dim streamWriter As New IO.StreamWriter(Application.StartupPath & "\sounds.aini")
 
             ' Voice must stay the first line written. getSoundPreferences builds the formal and
             ' casual paths from get_Voice at the moment each later line is read, so a Voice line

@@ -56,7 +56,6 @@ Partial Public Class frmAddFiles
         folder = Nothing
         sf = Nothing
         objFSO = Nothing
-        sf = Nothing
         subFolder = Nothing
         objFolder = Nothing
         ' The form closes only after a folder was chosen, whether or not the library update added

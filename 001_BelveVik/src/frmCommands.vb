@@ -1,9 +1,7 @@
 Public Class frmCommands
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Dim x As frmPeltazoGUI = Forms.frmPeltazo
-
         ' setFormFocus is called on a main-window form before this dialog closes.
-        setFormFocus(x)
+        setFormFocus(Forms.frmPeltazo)
         Me.Close()
     End Sub
 

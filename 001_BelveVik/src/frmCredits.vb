@@ -1,8 +1,7 @@
 Public Class frmCredits
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Dim x As frmPeltazoGUI = Forms.frmPeltazo
-        setFormFocus(x)
+        setFormFocus(Forms.frmPeltazo)
         Me.Close()
     End Sub
 

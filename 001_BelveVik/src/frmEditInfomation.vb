@@ -354,7 +354,6 @@ Public Class frmEditInfomation
         Dim msgboxInfo As String
         Dim mediaList As IWMPPlaylist
         Dim i As Integer
-        Dim upperlimit As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the artist " & originalArtist & Chr(13) & Chr(10) & " to the artist " & txtArtist.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
@@ -381,7 +380,6 @@ Public Class frmEditInfomation
         Dim msgboxInfo As String
         Dim mediaList As IWMPPlaylist
         Dim i As Integer
-        Dim upperlimit As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the genre " & originalGenre & Chr(13) & Chr(10) & " to the genre " & txtGenre.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
@@ -406,7 +404,6 @@ Public Class frmEditInfomation
         Dim msgboxInfo As String
         Dim mediaList As IWMPPlaylist
         Dim i As Integer
-        Dim upperlimit As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
         msgboxInfo = "Do you wish to change all songs with the album " & originalAlbum & Chr(13) & Chr(10) & " to the album " & txtAlbum.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then

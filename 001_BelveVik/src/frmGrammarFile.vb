@@ -13,8 +13,6 @@ Public Class frmGrammarFile
 
     End Sub
 
-    Private apppath As String
-
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Me.Close()
     End Sub

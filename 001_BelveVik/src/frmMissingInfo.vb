@@ -7,8 +7,8 @@ Public Class frmMissingInfo
 
     Public Sub loadExludedMedia(ByVal mediaplayer As AxWMPLib.AxWindowsMediaPlayer)
         Dim frmLoading As New frmUpdateLib, pList As WMPLib.IWMPPlaylist, xFound As Boolean
-        Dim eArray As ArrayList, sArray As ArrayList, a As Integer, b As Integer, c As Integer, d As Integer, e As Integer, f As Integer
-        Dim j As Integer, withoutGenre As WMPLib.IWMPPlaylist, withoutArtist As WMPLib.IWMPPlaylist, artists As WMPLib.IWMPStringCollection
+        Dim eArray As ArrayList, sArray As ArrayList, a As Integer, b As Integer, c As Integer, d As Integer, e As Integer
+        Dim withoutGenre As WMPLib.IWMPPlaylist, withoutArtist As WMPLib.IWMPPlaylist, artists As WMPLib.IWMPStringCollection
         Dim genres As WMPLib.IWMPStringCollection
 
         frmLoading.Label1.Text = "Retrieving list. Please wait..."
@@ -198,7 +198,6 @@ Public Class frmMissingInfo
         lblCount.Text = lstTitle.Items.Count & " Songs"
         frmLoading.Close()
 
-        On Error Resume Next
         ' Playback is restored only if it was playing on load. On Error Resume Next keeps a failed
         ' restore from raising an error.
         If Not xPlaylist Is Nothing Then

@@ -33,7 +33,7 @@ Public Class frmOptions
         Me.ckNickName.Checked = pVariables.getNickname()
         Me.ckVisualReco.Checked = pVariables.getVisualReco()
         Me.ckAudioReco.Checked = pVariables.getAudioReco()
-        Me.ckDebugMenu.Checked = CBool(pVariables.get_debugmenu())
+        Me.ckDebugMenu.Checked = pVariables.get_debugmenu()
 
         ' Only the values 10 through 60 in steps of 10 select an entry. Checking ckOpacity enables
         ' the combo box through its handler.

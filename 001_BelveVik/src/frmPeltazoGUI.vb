@@ -246,7 +246,6 @@ Public Class frmPeltazoGUI
         Me.Cursor = Cursors.Default
         If pVariables.getFirstTime() = True Then
             Dim niftyform As frmFirstTime = New frmFirstTime
-            niftyform = New frmFirstTime()
             niftyform.Show()
             niftyform.Focus()
 
@@ -270,7 +269,7 @@ Public Class frmPeltazoGUI
         ' Opacity is stored as a transparency percentage: 30 gives (100 - 30) / 100 = 0.7.
         Me.Opacity = (100 - pVariables.getOpacity()) / 100
         Me.SpeechController.Visible = pVariables.getVisualReco()
-        Me.mnuDebug.Visible = CType(pVariables.get_debugmenu, Boolean)
+        Me.mnuDebug.Visible = pVariables.get_debugmenu
         pVariables.set_MediaPlayer(Me.MediaPlayer)
         pVariables.set_SpeechController(Me.SpeechController)
         pVariables.setPlayList(Me.PlayList)
@@ -517,7 +516,7 @@ Public Class frmPeltazoGUI
     End Sub
 
     Private Sub mnuViewGF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewGF.Click
-        Dim form As Object = New frmGrammarFile
+        Dim form As New frmGrammarFile
         form.Show()
     End Sub
 
@@ -708,9 +707,7 @@ Public Class frmPeltazoGUI
                 cmdPlay.Image = Me.imgPlay.Images(0)
                 playstate = "Paused"
 
-                Dim msj As IWMPMedia
-                msj = MediaPlayer.currentPlaylist.item(i)
-                MediaPlayer.controls.playItem(msj)
+                MediaPlayer.controls.playItem(MediaPlayer.currentPlaylist.item(i))
                 play()
 
                 Return True
@@ -1464,7 +1461,7 @@ Err_Handler: timer.Stop()
 
                     Case ("View Grammar")
 
-                        Dim frm As Object = New frmGrammarFile
+                        Dim frm As New frmGrammarFile
                         frm.Show()
                     Case ("View Commands")
                         Dim frm As New frmCommands
@@ -1726,7 +1723,6 @@ Err_Handler:
         MediaPlayer.currentPlaylist = Me.MediaPlayer.playlistCollection.getAll.Item(0)
         updatePlayList()
         System.Windows.Forms.Application.DoEvents()
-        Me.Refresh()
         Me.Refresh()
 
     End Sub

@@ -276,10 +276,7 @@ Module pVariables
     End Sub
 
 
-    ''' <summary>
-    ''' Returns pDebugMenu boxed as Object, although set_debugmenu takes a Boolean.
-    ''' </summary>
-    Function get_debugmenu() As Object
+    Function get_debugmenu() As Boolean
         Return pDebugMenu
     End Function
     Sub set_debugmenu(ByVal newValue As Boolean)
@@ -668,10 +665,7 @@ Module pVariables
 
 #Region "Supress Excluded Notification "
 
-    ''' <summary>
-    ''' Declared without a return type, so the Boolean comes back boxed as Object.
-    ''' </summary>
-    Public Function getpSuppressExcludedNotification()
+    Public Function getpSuppressExcludedNotification() As Boolean
 
         Return pSuppressExcludedNotification
     End Function

@@ -106,17 +106,17 @@ namespace MEDIALib
     internal _DMediaEvents_SinkHelper()
     {
       this.m_dwCookie = 0;
-      this.m_CDVolumeDelegate = (_DMediaEvents_CDVolumeEventHandler) null;
-      this.m_CDMuteDelegate = (_DMediaEvents_CDMuteEventHandler) null;
-      this.m_VUPeakLevelDelegate = (_DMediaEvents_VUPeakLevelEventHandler) null;
-      this.m_MediaPositionDelegate = (_DMediaEvents_MediaPositionEventHandler) null;
-      this.m_FileLoadedDelegate = (_DMediaEvents_FileLoadedEventHandler) null;
-      this.m_FinishedDelegate = (_DMediaEvents_FinishedEventHandler) null;
-      this.m_ErrorDelegate = (_DMediaEvents_ErrorEventHandler) null;
-      this.m_MouseMoveDelegate = (_DMediaEvents_MouseMoveEventHandler) null;
-      this.m_MouseUpDelegate = (_DMediaEvents_MouseUpEventHandler) null;
-      this.m_DblClickDelegate = (_DMediaEvents_DblClickEventHandler) null;
-      this.m_ClickDelegate = (_DMediaEvents_ClickEventHandler) null;
+      this.m_CDVolumeDelegate = null;
+      this.m_CDMuteDelegate = null;
+      this.m_VUPeakLevelDelegate = null;
+      this.m_MediaPositionDelegate = null;
+      this.m_FileLoadedDelegate = null;
+      this.m_FinishedDelegate = null;
+      this.m_ErrorDelegate = null;
+      this.m_MouseMoveDelegate = null;
+      this.m_MouseUpDelegate = null;
+      this.m_DblClickDelegate = null;
+      this.m_ClickDelegate = null;
     }
   }
 }
