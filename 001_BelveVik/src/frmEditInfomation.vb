@@ -331,7 +331,7 @@ Public Class frmEditInfomation
     Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
         'Purpose; shows the help information. 
         Dim helpData As String
-        helpData = "Too long: A given field must be no more than 35 characters long." & Chr(13) & Chr(10) & "This keeps the accuracy of speech high." & Chr(13) & Chr(10) & "Invalid Characters: Certain characters are not allowed in a field." & Chr(13) & Chr(10) & "They are ! @ # $ % ^ & * ~ _ / < >"
+        helpData = "Too long: A given field must be no more than 35 characters long." & vbCrLf & "This keeps the accuracy of speech high." & vbCrLf & "Invalid Characters: Certain characters are not allowed in a field." & vbCrLf & "They are ! @ # $ % ^ & * ~ _ / < >"
         MsgBox(helpData, MsgBoxStyle.OkOnly, "Edit Help")
     End Sub
 
@@ -355,7 +355,7 @@ Public Class frmEditInfomation
         Dim mediaList As IWMPPlaylist
         Dim i As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
-        msgboxInfo = "Do you wish to change all songs with the artist " & originalArtist & Chr(13) & Chr(10) & " to the artist " & txtArtist.Text & "?"
+        msgboxInfo = "Do you wish to change all songs with the artist " & originalArtist & vbCrLf & " to the artist " & txtArtist.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             ' getByAttribute matches the old value exactly, so songs whose text differs even
             ' slightly are left alone. The song being edited is in this list too and is written
@@ -381,7 +381,7 @@ Public Class frmEditInfomation
         Dim mediaList As IWMPPlaylist
         Dim i As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
-        msgboxInfo = "Do you wish to change all songs with the genre " & originalGenre & Chr(13) & Chr(10) & " to the genre " & txtGenre.Text & "?"
+        msgboxInfo = "Do you wish to change all songs with the genre " & originalGenre & vbCrLf & " to the genre " & txtGenre.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             ' The same exact match on the old genre applies here. All matching songs are rewritten
             ' before the genre list is touched.
@@ -405,7 +405,7 @@ Public Class frmEditInfomation
         Dim mediaList As IWMPPlaylist
         Dim i As Integer
         peltazoPlayer = pVariables.get_MediaPlayer
-        msgboxInfo = "Do you wish to change all songs with the album " & originalAlbum & Chr(13) & Chr(10) & " to the album " & txtAlbum.Text & "?"
+        msgboxInfo = "Do you wish to change all songs with the album " & originalAlbum & vbCrLf & " to the album " & txtAlbum.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("album", originalAlbum)
             For i = 0 To mediaList.count - 1 Step 1

@@ -158,7 +158,7 @@ Public Class frmMissingInfo
     Private Sub frmMissingInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim xMedia As WMPLib.IWMPMedia, xPlaylist As WMPLib.IWMPPlaylist, xPos As Double
 
-        If pVariables.get_MediaPlayer.playState = 3 = True Then
+        If pVariables.get_MediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
             xPlaylist = pVariables.get_MediaPlayer.currentPlaylist
             xMedia = pVariables.get_MediaPlayer.currentMedia
             xPos = pVariables.get_MediaPlayer.controls.currentPosition

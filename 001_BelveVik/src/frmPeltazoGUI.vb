@@ -211,9 +211,8 @@ Public Class frmPeltazoGUI
         If pVariables.getAudioReco() = True Then
             If pVariables.get_Voice() = "Computer" Then
                 Forms.voice = New SpeechLib.SpVoiceClass
-                ' Flag 0 is the SAPI default, so Speak returns only after the greeting has been
-                ' spoken.
-                Forms.voice.Speak(pVariables.get_Hello(), 0)
+                ' With the default flags Speak returns only after the greeting has been spoken.
+                Forms.voice.Speak(pVariables.get_Hello(), SpeechLib.SpeechVoiceSpeakFlags.SVSFDefault)
             Else
                 Dim player As New SoundPlayer(pVariables.getp_Hello)
                 player.PlaySound()
