@@ -479,7 +479,7 @@ ReadList:
     ''' getSoundPreferences. Levels are read back there as 0 none, 1 formal, 2 casual and 3 the
     ''' Minotro set.
     ''' </summary>
-    Function writeSoundPreferences(ByVal hello As Integer, ByVal goodbye As Integer, ByVal sf As Integer, ByVal snf As Integer, ByVal ok As Integer, ByVal err As Integer, ByVal settings As Integer, ByVal spe As Integer, ByVal spd As Integer, ByVal play As Integer, ByVal stopped As Integer, ByVal nxt As Integer, ByVal prev As Integer, ByVal pause As Integer, ByVal voice As String)
+    Sub writeSoundPreferences(ByVal hello As Integer, ByVal goodbye As Integer, ByVal sf As Integer, ByVal snf As Integer, ByVal ok As Integer, ByVal err As Integer, ByVal settings As Integer, ByVal spe As Integer, ByVal spd As Integer, ByVal play As Integer, ByVal stopped As Integer, ByVal nxt As Integer, ByVal prev As Integer, ByVal pause As Integer, ByVal voice As String)
         'Writes the preferences for the computer sounds to file
 
         Dim streamWriter As New IO.StreamWriter(Application.StartupPath & "\sounds.aini")
@@ -505,13 +505,13 @@ ReadList:
             streamWriter.WriteLine("Paused: " & pause)
 
             streamWriter.Close()
-    End Function
+    End Sub
     ''' <summary>
     ''' Reads sounds.aini from appPath. Each entry stores its level through the sets_ setter and a
     ''' wave path through the setp_ setter. A level outside 0 to 3 is stored but leaves the path as
     ''' it was. A non-numeric level throws to the caller, since nothing here catches it.
     ''' </summary>
-    Function getSoundPreferences()
+    Sub getSoundPreferences()
         'Reads the preferences for the computer sounds from file
 
         Dim streamReader As IO.StreamReader = New IO.StreamReader(appPath + "\sounds.aini")
@@ -770,7 +770,7 @@ ReadList:
 
         Loop Until currentLine Is Nothing
 
-    End Function
+    End Sub
     ''' <summary>
     ''' Reads hal.aini purely by position. The first line goes to set_Hello, the second to
     ''' set_Goodbye, and so on through the fourteenth. Extra lines are ignored, and a short file
@@ -778,7 +778,7 @@ ReadList:
     ''' set_sf, set_pause before set_next), so lines cannot be carried across in that order. Like
     ''' getSoundPreferences, it depends on appPath already being set.
     ''' </summary>
-    Function getComputerVoiceLines()
+    Sub getComputerVoiceLines()
         'Reads the preferences for the computer speech and caption responses
 
         Dim streamReader As IO.StreamReader = New IO.StreamReader(appPath + "\hal.aini")
@@ -824,5 +824,5 @@ ReadList:
 
         Loop Until currentLine Is Nothing
 
-    End Function
+    End Sub
 End Module

@@ -110,7 +110,7 @@ Err_Handler:
 
 #End Region
 
-	Public Function eventStart()
+	Public Sub eventStart()
 		On Error GoTo Err_Handler
 		' Pixels per second of media. With sliderBox 400 wide, the bar 20 wide and a
 		' duration of 190, xMove is 2.
@@ -122,28 +122,28 @@ Err_Handler:
 		' media.duration = number of maximum value
 		xMove = (sliderBox.Width - sliderBar.Width) / pMediaPlayer.currentMedia.duration
 		Timer.Start()
-		Exit Function
+		Exit Sub
 Err_Handler:
 		' If the media can't be read, a zero scale keeps the bar at the left edge while the
 		' timer still runs.
 		xMove = 0
 		Timer.Start()
 		Refresh()
-	End Function
+	End Sub
 
 	''' <summary>
 	''' Stop returns the bar to the start; pause leaves it where it is.
 	''' </summary>
-	Public Function eventStop()
+	Public Sub eventStop()
 		sliderBar.Left = 0
 		Timer.Stop()
 		Refresh()
-	End Function
+	End Sub
 
-	Public Function eventPause()
+	Public Sub eventPause()
 		Timer.Stop()
 		Refresh()
-	End Function
+	End Sub
 
 	Private Sub UserControl_Resize()
 		sliderBox.Width = Me.Width - 180
