@@ -119,7 +119,7 @@ Module Com
             sl.WriteLine("<ft>" & pVariables.getFirstTime)
             sl.WriteLine("<Volume>" & pVariables.get_VolumeLevel)
             sl.WriteLine("<Shuffle>" & pVariables.get_Shuffle)
-            sl.WriteLine("<frmAddFiles.subFolders>" & pVariables.get_IncludeSubFolers)
+            sl.WriteLine("<frmAddFiles.subFolders>" & pVariables.get_IncludeSubfolders)
             sl.WriteLine("<DebugMenu>" & pVariables.get_debugmenu)
             sl.WriteLine("<SuppressExcluded>" & pVariables.getpSuppressExcludedNotification)
             sl.Close()
@@ -802,7 +802,7 @@ ReadList:
                 Case 4
                     pVariables.set_okay(currentLine)
                 Case 5
-                    pVariables.set_err(currentLine)
+                    pVariables.set_error(currentLine)
                 Case 6
                     pVariables.set_SettingsChanged(currentLine)
                 Case 7

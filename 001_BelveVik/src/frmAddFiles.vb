@@ -67,7 +67,7 @@ Partial Public Class frmAddFiles
         ' ******************************************************************************************
         ' INITIALIZE FORM WITH INCLUDE SUBFOLDERS AS TRUE IF THATS WHAT PREFERENCES ARE SET AT
         ' ******************************************************************************************
-        If pVariables.get_IncludeSubFolers = True Then
+        If pVariables.get_IncludeSubfolders = True Then
             ' Setting Checked here raises CheckedChanged, so loading also writes the preference
             ' back and calls updateAIEKONpref. A false preference leaves the designer default,
             ' which is unchecked.

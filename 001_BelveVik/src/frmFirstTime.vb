@@ -9,7 +9,7 @@ Public Class frmFirstTime
 
     End Sub
 
-    Private Sub Buton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim choice As Integer
         Dim msg As String
 

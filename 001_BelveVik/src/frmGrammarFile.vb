@@ -17,7 +17,7 @@ Public Class frmGrammarFile
         Me.Close()
     End Sub
 
-    Private Sub fmrGrammarFile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGrammarFile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim msg As System.Exception
 
         'set the focus

@@ -2009,7 +2009,6 @@ Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
 
         tmrTextScroll.Stop()
 
-        'changes skip autoAlign start
         If Len(lblTitle.Text) > 39 Then
             tmrTextScroll.Enabled = True
             lblText = lblTitle
@@ -2030,7 +2029,6 @@ Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
             tmrTextScroll.Enabled = False
             lblText.TextAlign = ContentAlignment.MiddleCenter
         End If
-        'changes skip autoAlign end
 
     End Sub
 
@@ -2058,7 +2056,6 @@ Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
                 Dim substr As String = lblTextStr.Substring(scrollOffset).PadRight(39)
                 lblText.Text = substr
 
-                'changes skip autoAlign start
                 If Len(substr.Trim) = 0 Then
                     ' A tail made only of spaces restarts at offset 0 rather than scrolling
                     ' through blanks.
@@ -2066,7 +2063,6 @@ Err_Handler: MsgBox("This disc does not have audio tracks available to play.")
                 End If
             End If
 
-            'changes skip autoAlign end
         Finally
             ' Cleared in Finally so the early Exit Sub for negative offsets also lets TextChanged
             ' work again.

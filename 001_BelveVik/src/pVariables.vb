@@ -212,10 +212,7 @@ Module pVariables
     Function get_error() As Object
         Return c_err
     End Function
-    ''' <summary>
-    ''' The setter is named set_err while its getter is get_error; both use c_err.
-    ''' </summary>
-    Sub set_err(ByVal newstr As String)
+    Sub set_error(ByVal newstr As String)
         c_err = newstr
     End Sub
 
@@ -637,7 +634,7 @@ Module pVariables
 #Region "IncludeSubFolders"
 
 
-    Public Function get_IncludeSubFolers() As Boolean
+    Public Function get_IncludeSubfolders() As Boolean
         Return pIncludeSubfolders
     End Function
 
@@ -677,7 +674,7 @@ Module pVariables
 
 #End Region
 
-#Region "pauseAndRemember()"
+#Region "pausePlaybackandStore()"
 
     ''' <summary>
     ''' Acts only when the playlist box holds items. It then pauses, records the position, playlist
