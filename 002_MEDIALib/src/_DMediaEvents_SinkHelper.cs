@@ -30,28 +30,28 @@ namespace MEDIALib
     public _DMediaEvents_DblClickEventHandler m_DblClickDelegate;
     public _DMediaEvents_ClickEventHandler m_ClickDelegate;
 
-    public void CDVolume(int a)
+    public void CDVolume(int lVolume)
     {
       if (m_CDVolumeDelegate != null)
-        m_CDVolumeDelegate(a);
+        m_CDVolumeDelegate(lVolume);
     }
 
-    public void CDMute(bool a)
+    public void CDMute(bool bMuteFlag)
     {
       if (m_CDMuteDelegate != null)
-        m_CDMuteDelegate(a);
+        m_CDMuteDelegate(bMuteFlag);
     }
 
-    public void VUPeakLevel(short a, short b, short c)
+    public void VUPeakLevel(short nChannels, short leftMeter, short rightMeter)
     {
       if (m_VUPeakLevelDelegate != null)
-        m_VUPeakLevelDelegate(a, b, c);
+        m_VUPeakLevelDelegate(nChannels, leftMeter, rightMeter);
     }
 
-    public void MediaPosition(string a, int b)
+    public void MediaPosition(string TimeLength, int Position)
     {
       if (m_MediaPositionDelegate != null)
-        m_MediaPositionDelegate(a, b);
+        m_MediaPositionDelegate(TimeLength, Position);
     }
 
     public void FileLoaded()
@@ -70,22 +70,22 @@ namespace MEDIALib
     /// The ref string and ref bool are passed through by reference, so a handler's changes to them
     /// reach the control after this returns.
     /// </summary>
-    public void Error(short a, ref string b, int c, string d, string e, int f, ref bool g)
+    public void Error(short Number, ref string Description, int Scode, string Source, string HelpFile, int HelpContext, ref bool CancelDisplay)
     {
       if (m_ErrorDelegate != null)
-        m_ErrorDelegate(a, ref b, c, d, e, f, ref g);
+        m_ErrorDelegate(Number, ref Description, Scode, Source, HelpFile, HelpContext, ref CancelDisplay);
     }
 
-    public void MouseMove(short a, short b, int c, int d)
+    public void MouseMove(short Button, short Shift, int x, int y)
     {
       if (m_MouseMoveDelegate != null)
-        m_MouseMoveDelegate(a, b, c, d);
+        m_MouseMoveDelegate(Button, Shift, x, y);
     }
 
-    public void MouseUp(short a, short b, int c, int d)
+    public void MouseUp(short Button, short Shift, int x, int y)
     {
       if (m_MouseUpDelegate != null)
-        m_MouseUpDelegate(a, b, c, d);
+        m_MouseUpDelegate(Button, Shift, x, y);
     }
 
     public void DblClick()
