@@ -361,7 +361,7 @@ Public Class frmEditInfomation
             ' slightly are left alone. The song being edited is in this list too and is written
             ' again by cmdOK_Click.
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("Artist", originalArtist)
-            For i = 0 To mediaList.count - 1 Step 1
+            For i = 0 To mediaList.count - 1
                 mediaList.Item(i).setItemInfo("Artist", txtArtist.Text)
             Next
             ' From here on, errors are skipped. If the old artist is not in ArtistList, IndexOf
@@ -386,7 +386,7 @@ Public Class frmEditInfomation
             ' The same exact match on the old genre applies here. All matching songs are rewritten
             ' before the genre list is touched.
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("genre", originalGenre)
-            For i = 0 To mediaList.count - 1 Step 1
+            For i = 0 To mediaList.count - 1
                 mediaList.Item(i).setItemInfo("genre", txtGenre.Text)
             Next
             With Forms.frmPeltazo
@@ -408,7 +408,7 @@ Public Class frmEditInfomation
         msgboxInfo = "Do you wish to change all songs with the album " & originalAlbum & vbCrLf & " to the album " & txtAlbum.Text & "?"
         If MsgBox(msgboxInfo, MsgBoxStyle.YesNo, "Change All Entries?") = MsgBoxResult.Yes Then
             mediaList = peltazoPlayer.mediaCollection.getByAttribute("album", originalAlbum)
-            For i = 0 To mediaList.count - 1 Step 1
+            For i = 0 To mediaList.count - 1
                 mediaList.Item(i).setItemInfo("album", txtAlbum.Text)
             Next
             With Forms.frmPeltazo

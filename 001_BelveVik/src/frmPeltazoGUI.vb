@@ -715,51 +715,51 @@ Public Class frmPeltazoGUI
         Return False
     End Function
     Private Sub mnuCredits_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCredits.Click
-        Dim ff As New frmCredits
-        ff.Show()
-        ff.lblAbout1.Visible = False
-        ff.lblAbout2.Visible = False
-        ff.lblAbout3.Visible = False
+        Dim credits As New frmCredits
+        credits.Show()
+        credits.lblAbout1.Visible = False
+        credits.lblAbout2.Visible = False
+        credits.lblAbout3.Visible = False
 
-        ff.lblCredits.Visible = True
-        ff.lblcredits2.Visible = True
-        ff.lblcredits3.Visible = True
-        ff.lblcredits4.Visible = True
-        ff.lblcredits5.Visible = True
-        ff.lblCredits6.Visible = True
-        ff.lblCredits7.Visible = True
-        ff.lblCredits8.Visible = True
+        credits.lblCredits.Visible = True
+        credits.lblcredits2.Visible = True
+        credits.lblcredits3.Visible = True
+        credits.lblcredits4.Visible = True
+        credits.lblcredits5.Visible = True
+        credits.lblCredits6.Visible = True
+        credits.lblCredits7.Visible = True
+        credits.lblCredits8.Visible = True
 
-        ff.lblCredits.Left = 28
-        ff.lblcredits2.Left = 28
-        ff.lblcredits3.Left = 28
-        ff.lblcredits4.Left = 28
-        ff.lblcredits5.Left = 28
-        ff.lblCredits6.Left = 28
-        ff.lblCredits7.Left = 28
-        ff.lblCredits8.Left = 28
+        credits.lblCredits.Left = 28
+        credits.lblcredits2.Left = 28
+        credits.lblcredits3.Left = 28
+        credits.lblcredits4.Left = 28
+        credits.lblcredits5.Left = 28
+        credits.lblCredits6.Left = 28
+        credits.lblCredits7.Left = 28
+        credits.lblCredits8.Left = 28
 
-        ff.cmdCredits.Text = "About"
-        ff.Text = "Credits"
+        credits.cmdCredits.Text = "About"
+        credits.Text = "Credits"
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
-        Dim fd As New frmCredits
-        fd.Show()
-        fd.lblCredits.Visible = False
-        fd.lblcredits2.Visible = False
-        fd.lblcredits3.Visible = False
-        fd.lblcredits4.Visible = False
-        fd.lblcredits5.Visible = False
-        fd.lblCredits6.Visible = False
-        fd.lblCredits7.Visible = False
-        fd.lblCredits8.Visible = False
+        Dim about As New frmCredits
+        about.Show()
+        about.lblCredits.Visible = False
+        about.lblcredits2.Visible = False
+        about.lblcredits3.Visible = False
+        about.lblcredits4.Visible = False
+        about.lblcredits5.Visible = False
+        about.lblCredits6.Visible = False
+        about.lblCredits7.Visible = False
+        about.lblCredits8.Visible = False
 
-        fd.lblAbout1.Visible = True
-        fd.lblAbout2.Visible = True
-        fd.lblAbout3.Visible = True
+        about.lblAbout1.Visible = True
+        about.lblAbout2.Visible = True
+        about.lblAbout3.Visible = True
 
-        fd.Text = "About"
+        about.Text = "About"
     End Sub
 
     Private Sub mnuCommands_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCommands.Click

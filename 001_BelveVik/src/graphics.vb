@@ -11,14 +11,14 @@ Module graphics
     Dim frmSize As Size
     Dim frmLocation As Point
 
-    Dim j As Integer
+    Dim growthStep As Integer
 
     ''' <summary>
     ''' Sets the form to full width and zero height, then grows its height one pixel per step until
     ''' it reaches formSize.Height. Afterwards it starts a timer whose Tick repeats the same step.
     ''' </summary>
     Public Sub openForm(ByVal formControl As Form, ByVal formSize As Size, ByVal formLocation As Point)
-        j = 1
+        growthStep = 1
 
         frmControl = formControl
         frmSize = formSize
@@ -41,11 +41,11 @@ Module graphics
         Dim i As Integer
         While frmControl.Height < frmSize.Height
 
-            If (frmControl.Height + j) > frmSize.Height Then
+            If (frmControl.Height + growthStep) > frmSize.Height Then
                 frmControl.Height = frmSize.Height
             End If
 
-            frmControl.Height = frmControl.Height + j
+            frmControl.Height = frmControl.Height + growthStep
             frmControl.Top = frmLocation.Y - frmControl.Height / 2
 
             'pause
@@ -66,10 +66,10 @@ Module graphics
     ''' </summary>
     Public Sub tmr_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr.Tick
 
-        If (frmControl.Height + j) > frmSize.Height Then
+        If (frmControl.Height + growthStep) > frmSize.Height Then
             frmControl.Height = frmSize.Height
         Else
-            frmControl.Height = frmControl.Height + j
+            frmControl.Height = frmControl.Height + growthStep
         End If
         frmControl.Top = frmLocation.Y - frmControl.Height / 2
 
