@@ -1119,8 +1119,8 @@ Err_Handler: timer.Stop()
     ''' </summary>
     Private Sub frmPeltazoGUI_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If frmOptionsIsActive = True Then
-            Dim frmhwnd As Form = Com.getFormFocus
-            frmhwnd.Focus()
+            Dim focusedForm As Form = Com.getFormFocus
+            focusedForm.Focus()
         Else
             Com.setFormFocus(Me)
         End If
