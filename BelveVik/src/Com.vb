@@ -135,7 +135,6 @@ Module Com
     ''' </summary>
     Sub writeGrammar(ByVal mediaplayer As AxWMPLib.AxWindowsMediaPlayer, ByVal useNick As Boolean)
 
-        Dim valid As Boolean = True
         Dim commandString As String = pVariables.getCommandString
         Dim i As Integer
         ' A non-empty command prefix gets a trailing space. With prefix "Computer" a phrase
